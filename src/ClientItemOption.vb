@@ -1,0 +1,500 @@
+Option Strict Off
+''' <summary>
+''' This form loads an item option file, shows one grid row per option, and saves or exports the
+''' rows.
+''' </summary>
+Public Class ClientItemOption
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+    End Sub
+
+    Private m_Ctextfile As System.ComponentModel.IBindingList
+    ''' <summary>
+    ''' Load reads both fields, so the creator sets them before Show, as Button2_Click does.
+    ''' </summary>
+    Friend filename As String 'These need to be set when the form is created
+    Friend p() As Globals.CIOption
+    Friend filepath As String
+    Private afterCurrentCellChanged As Boolean
+    Private Sub ServerCIOption_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim c As DataGridTextBoxColumn
+
+        ' The previous cursor is restored once loading finishes.
+        Dim LastCursor As Object = Cursor.Current
+        Cursor.Current = Cursors.WaitCursor
+        Me.Text = Globals.Appname & " - " & filename
+
+        ' The path is plain string concatenation, so filepath must already end with a directory
+        ' separator. For example, "C:\Data\" & "ItemOption.bmd" gives "C:\Data\ItemOption.bmd".
+        Dim filepath As String = Me.filepath & Me.filename
+        Dim b() As Byte = CommonFunctions.ReadLFile(filepath)
+        ' The arguments 76, 0 and 2 are the same ones EncryptSBMD gets in Closing and in Save.
+        ' Keep all three calls in step, or a saved file will not decode the same way when it is
+        ' next opened.
+        Dim p2() As Byte = BMDFuntions.DecryptSBMD(b, 76, 0, 2)
+        p = BMDFuntions.ParseItemOptionBMD(p2)
+        ' A failed parse leaves p as Nothing and the form closes itself from Load. The Closing
+        ' handler checks p first, so no save prompt appears for a file that never loaded.
+        If p Is Nothing Then
+            Me.Close()
+            Me.Dispose()
+            Return
+        End If
+        ' The grid edits these row wrappers, not p. Changes reach p only through DataUnload.
+        m_Ctextfile = New CIOptionFileGridData
+
+        Dim i As Integer = 0
+        For i = 0 To UBound(p)
+            m_Ctextfile.Add(New CIOptionFileRow(p(i)))
+        Next
+
+        DataGrid1.DataSource = m_Ctextfile
+
+        Dim myDataGridTableStyle As New DataGridTableStyle
+        ' DataGrid applies this style only when MappingName equals the bound list's type name. If
+        ' they differ, the grid falls back to its default columns and these headers and widths are
+        ' lost.
+        myDataGridTableStyle.MappingName = "CIOptionFileGridData"
+
+        ' Bind the TableStyle's GridColumnStyle type to data-bound columns
+        c = New DataGridTextBoxColumn
+        ' Each MappingName has to match a property name on the row objects exactly, or that column
+        ' does not appear.
+        c.MappingName = "ID"
+        c.HeaderText = "Item ID"
+        c.Width = 50
+        c.NullText = "N/A"
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "name"
+        c.HeaderText = "Name"
+        c.Width = 200
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "bytea"
+        c.HeaderText = "Byte1"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteb"
+        c.HeaderText = "Byte2"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "bytec"
+        c.HeaderText = "Byte3"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byted"
+        c.HeaderText = "Byte4"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "bytee"
+        c.HeaderText = "Byte5"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "bytef"
+        c.HeaderText = "Byte6"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteg"
+        c.HeaderText = "Byte7"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteh"
+        c.HeaderText = "Byte8"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "bytei"
+        c.HeaderText = "Byte9"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "bytej"
+        c.HeaderText = "Byte10"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "bytek"
+        c.HeaderText = "Byte11"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "bytel"
+        c.HeaderText = "Byte12"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "bytem"
+        c.HeaderText = "Byte13"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byten"
+        c.HeaderText = "Byte14"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteo"
+        c.HeaderText = "Byte15"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+
+        'Second Row
+        c = New DataGridTextBoxColumn
+        c.MappingName = "bytep"
+        c.HeaderText = "Byte16"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteq"
+        c.HeaderText = "Byte17"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byter"
+        c.HeaderText = "Byte18"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "bytes"
+        c.HeaderText = "Byte19"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "bytet"
+        c.HeaderText = "Byte20"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteu"
+        c.HeaderText = "Byte21"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "bytev"
+        c.HeaderText = "Byte22"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "bytew"
+        c.HeaderText = "Byte23"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "bytex"
+        c.HeaderText = "Byte24"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "bytey"
+        c.HeaderText = "Byte25"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "bytez"
+        c.HeaderText = "Byte26"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteAA"
+        c.HeaderText = "Byte27"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+
+        'Third Row 
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteBB"
+        c.HeaderText = "Byte28"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteCC"
+        c.HeaderText = "Byte29"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteDD"
+        c.HeaderText = "Byte30"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteEE"
+        c.HeaderText = "Byte31"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteFF"
+        c.HeaderText = "Byte32"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteGG"
+        c.HeaderText = "Byte33"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteHH"
+        c.HeaderText = "Byte34"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteII"
+        c.HeaderText = "Byte35"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteJJ"
+        c.HeaderText = "Byte36"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteKK"
+        c.HeaderText = "Byte37"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteLL"
+        c.HeaderText = "Byte38"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteMM"
+        c.HeaderText = "Byte39"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteNN"
+        c.HeaderText = "Byte40"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteOO"
+        c.HeaderText = "Byte41"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "bytePP"
+        c.HeaderText = "Byte42"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        c = New DataGridTextBoxColumn
+        c.MappingName = "byteQQ"
+        c.HeaderText = "Byte43"
+        c.Width = 30
+        c.NullText = " "
+        myDataGridTableStyle.GridColumnStyles.Add(c)
+        DataGrid1.TableStyles.Add(myDataGridTableStyle)
+
+        Cursor.Current = LastCursor
+    End Sub
+    Private Sub ServerCIOption_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+        ' Dock Top already sets the width. The 75 pixels leave room for the title bar, the borders
+        ' and the bottom-anchored button row.
+        DataGrid1.Height = Me.Height - 75
+    End Sub
+
+    Private Sub ServerCIOption_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        If p Is Nothing Then Return
+        ' HasUpdates is reached by late binding (Option Strict Off). The grid's data source must
+        ' expose it, or this throws at run time.
+        If CType(DataGrid1.DataSource.HasUpdates, Boolean) = True Then
+            Dim LastCursor As Object = Cursor.Current
+            Cursor.Current = Cursors.WaitCursor
+            ' Edits are copied into p before the prompt. Declining leaves them only in memory, and
+            ' they are dropped when the form closes.
+            DataUnload()
+            ' Returning without setting e.Cancel lets the form close unsaved. There is no way here
+            ' to cancel the close itself.
+            If CommonFunctions.PromptToSave() = False Then Return
+            Dim filepath As String = Me.filepath + Me.filename
+            Dim filedata() As Byte
+            Dim b() As Byte = BMDFuntions.EncodeItemOptionBMD(p)
+            filedata = BMDFuntions.EncryptSBMD(b, 76, 0, 2)
+            Cursor.Current = LastCursor
+            If CommonFunctions.WriteLFile(filepath, filedata) Then
+                ' FixCRC works on the file already on disk, so it must run after WriteLFile. The
+                ' message appears only when both steps succeed.
+                If CommonFunctions.FixCRC(Me.filepath, Me.filename) Then MsgBox("File Saved")
+            End If
+        End If
+    End Sub
+    ''' <summary>
+    ''' Only ID and name are copied back into p. The byte values that get saved or exported are
+    ''' always the ones parsed from the file, whatever was typed in those grid columns. The loop
+    ''' indexes p by the list position, so the list must not hold more rows than p.
+    ''' </summary>
+    Private Sub DataUnload()
+        Dim Count As Integer = m_Ctextfile.Count
+        Dim i As Integer = 0
+
+        For i = 0 To Count - 1
+            p(i).ID = m_Ctextfile(i).ID
+            p(i).name = m_Ctextfile(i).Name
+        Next
+
+    End Sub
+
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        ' The flag is cleared before anything is written, so Closing will not prompt again even if
+        ' the write below fails.
+        DataGrid1.DataSource.HasUpdates = False
+        Dim tempcursor As Object = Cursor.Current
+        Cursor.Current = Cursors.WaitCursor
+        DataUnload()
+        Dim filepath As String = Me.filepath + Me.filename
+        Dim filedata() As Byte
+        Dim b() As Byte = BMDFuntions.EncodeItemOptionBMD(p)
+        ' These are the same encode and encrypt steps that Closing uses, so both save paths
+        ' produce identical files.
+        filedata = BMDFuntions.EncryptSBMD(b, 76, 0, 2)
+        Cursor.Current = tempcursor
+        If CommonFunctions.WriteLFile(filepath, filedata) Then
+            If CommonFunctions.FixCRC(Me.filepath, Me.filename) Then MsgBox("File Saved")
+        End If
+    End Sub
+
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        If DataGrid1.DataSource.HasUpdates Then
+            DataUnload()
+        End If
+        ' There is one output line per entry in p. Each line has 45 tab-separated fields: ID, name
+        ' and 43 bytes. The last field has no trailing tab.
+        Dim outputarray(UBound(p)) As String
+        For i As Integer = 0 To UBound(outputarray)
+            outputarray(i) = p(i).ID.ToString & vbTab
+            outputarray(i) += p(i).name.ToString & vbTab
+            outputarray(i) += p(i).bytea.ToString & vbTab
+            outputarray(i) += p(i).byteb.ToString & vbTab
+            outputarray(i) += p(i).bytec.ToString & vbTab
+            outputarray(i) += p(i).byted.ToString & vbTab
+            outputarray(i) += p(i).bytee.ToString & vbTab
+            outputarray(i) += p(i).bytef.ToString & vbTab
+            outputarray(i) += p(i).byteg.ToString & vbTab
+            outputarray(i) += p(i).byteh.ToString & vbTab
+            outputarray(i) += p(i).bytei.ToString & vbTab
+            outputarray(i) += p(i).bytej.ToString & vbTab
+            outputarray(i) += p(i).bytek.ToString & vbTab
+            outputarray(i) += p(i).bytel.ToString & vbTab
+            outputarray(i) += p(i).bytem.ToString & vbTab
+            outputarray(i) += p(i).byten.ToString & vbTab
+            outputarray(i) += p(i).byteo.ToString & vbTab
+
+            'Second Row
+            outputarray(i) += p(i).bytep.ToString & vbTab
+            outputarray(i) += p(i).byteq.ToString & vbTab
+            outputarray(i) += p(i).byter.ToString & vbTab
+            outputarray(i) += p(i).bytes.ToString & vbTab
+            outputarray(i) += p(i).bytet.ToString & vbTab
+            outputarray(i) += p(i).byteu.ToString & vbTab
+            outputarray(i) += p(i).bytev.ToString & vbTab
+            outputarray(i) += p(i).bytew.ToString & vbTab
+            outputarray(i) += p(i).bytex.ToString & vbTab
+            outputarray(i) += p(i).bytey.ToString & vbTab
+            outputarray(i) += p(i).bytez.ToString & vbTab
+            outputarray(i) += p(i).byteAA.ToString & vbTab
+
+            'Third Row
+            outputarray(i) += p(i).byteBB.ToString & vbTab
+            outputarray(i) += p(i).byteCC.ToString & vbTab
+            outputarray(i) += p(i).byteDD.ToString & vbTab
+            outputarray(i) += p(i).byteEE.ToString & vbTab
+            outputarray(i) += p(i).byteFF.ToString & vbTab
+            outputarray(i) += p(i).byteGG.ToString & vbTab
+            outputarray(i) += p(i).byteHH.ToString & vbTab
+            outputarray(i) += p(i).byteII.ToString & vbTab
+            outputarray(i) += p(i).byteJJ.ToString & vbTab
+            outputarray(i) += p(i).byteKK.ToString & vbTab
+            outputarray(i) += p(i).byteLL.ToString & vbTab
+            outputarray(i) += p(i).byteMM.ToString & vbTab
+            outputarray(i) += p(i).byteNN.ToString & vbTab
+            outputarray(i) += p(i).byteOO.ToString & vbTab
+            outputarray(i) += p(i).bytePP.ToString & vbTab
+            outputarray(i) += p(i).byteQQ.ToString
+        Next
+
+        ' The dialog starts in the source file's folder with the source name filled in.
+        ExportSave.FileName = filename
+        ExportSave.InitialDirectory = filepath
+        If ExportSave.ShowDialog = DialogResult.OK Then
+            CommonFunctions.WriteTXTFile(ExportSave.FileName, outputarray)
+            MsgBox("File Exported To" & vbLf & vbCr & ExportSave.FileName)
+        End If
+
+        ' Once this is cleared, Closing no longer offers to save. Edits copied into p by
+        ' DataUnload reach the file only through Save.
+        DataGrid1.DataSource.HasUpdates = False
+    End Sub
+
+
+    ''' <summary>
+    ''' This opens a separate editor window with its own data. Two windows saving the same file
+    ''' overwrite each other, and the last save wins.
+    ''' </summary>
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Dim File As Globals.FileData
+        File = CommonFunctions.ChooseFile(filepath, "ItemOption BMD File (*.bmd) | *.bmd", "bmd")
+        ' A Nothing path means the user cancelled the chooser.
+        If File.Path Is Nothing Then Return
+        Dim frmalternate As New ClientItemOption
+        frmalternate.filename = File.Name
+        frmalternate.filepath = File.Path
+        frmalternate.Show()
+    End Sub
+End Class

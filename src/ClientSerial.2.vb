@@ -1,0 +1,4 @@
+Partial Public Class ClientSerial
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,474 @@
+Option Strict Off
+Option Explicit On
+
+''' <summary>
+''' Editor form for one skill file. Set filepath and filename before Show, because Load reads the
+''' file from them.
+''' </summary>
+Public Class ClientSkill
+    Inherits System.Windows.Forms.Form
+
+    Dim m_Cskillfile As System.ComponentModel.IBindingList
+    ''' <summary>
+    ''' The full path is filepath &amp; filename with nothing in between, so filepath must end with
+    ''' a directory separator.
+    ''' </summary>
+    Friend filename As String, filepath As String
+    Friend k() As CSkill
+    Dim afterCurrentCellChanged As Boolean
+    ''' <summary>
+    ''' Layout flag chosen in Load: 2 for 52-byte records, 0 for 60-byte records. Save passes the
+    ''' same value back, so the file keeps its layout.
+    ''' </summary>
+    Dim fsjmp As Integer
+    ''' <summary>
+    ''' Stays 52 unless Load detects the 60-byte layout.
+    ''' </summary>
+    Dim reclen As Integer = 52
+
+#Region "Event Handlers"
+    Private Sub ServerCSkill_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim temp As Object
+        temp = System.Windows.Forms.Cursor.Current
+        System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+        ' Display filename in window caption.
+        Me.Text = FenraTo.Globals.Appname & " - " & filename
+
+        'Create reader and open file.
+        Dim path As String = filepath & filename
+        Dim d() As Byte = ReadLFile(path)
+        ' (UBound(d) - 3) equals the file length minus 4 trailing bytes. If that is a whole number
+        ' of 52-byte records, the 52 layout is used; otherwise 60. Example: 5204 bytes gives 5200
+        ' / 52 = 100, so 52. A length that fits both sizes, such as 784 (780 = 15*52 = 13*60), is
+        ' read as 52.
+        If ((UBound(d) - 3) / 52) <> Int((UBound(d) - 3) / 52) Then
+            fsjmp = 0
+            reclen = 60
+        Else
+            fsjmp = 2
+        End If
+
+        ' Decrypt with the layout just detected. EncryptSBMD on save takes the same reclen and
+        ' fsjmp.
+        Dim id() As Byte = BMDFuntions.DecryptSBMD(d, reclen, 0, fsjmp)
+        ' ReDim Preserve builds a new, shorter array, so d keeps its length. The checksum shown
+        ' below covers the file without its last 4 bytes.
+        Dim lol As Byte() = d : ReDim Preserve lol(UBound(lol) - 4)
+        Dim nw As New FenraTo.ValrerelCRC
+        txtCRC.Text = nw.GetECRC(filepath, filename, lol)
+
+        k = BMDFuntions.ParseSkillBMD(id)
+        ' A failed parse closes the form during Load. The Closing handler then sees k Is Nothing
+        ' and skips the save prompt.
+        If k Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
+
+        ' Grid rows are built from k in order, so row i matches k(i). DataUnload depends on that.
+        m_Cskillfile = New CSkillFileGridData()
+
+        Dim i As Integer
+
+        For i = 0 To UBound(k)
+            m_Cskillfile.Add(New CSkillFileRow(k(i)))
+        Next
+
+        ' Populate datagrid
+        DataGrid1.DataSource = m_Cskillfile
+
+        Dim cstyle As New DataGridTableStyle
+        ' Must equal the list's type name, or the grid ignores this style and shows default
+        ' columns.
+        cstyle.MappingName = "CSkillFileGridData"
+        Dim tcstyle As DataGridTextBoxColumn
+
+        tcstyle = New DataGridTextBoxColumn
+        ' Each column MappingName must match a property name on CSkillFileRow. The headers are
+        ' only display text.
+        tcstyle.MappingName = "ID"
+        tcstyle.HeaderText = "ID"
+        tcstyle.Width = 30
+        tcstyle.NullText = "N/A"
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "Name"
+        tcstyle.HeaderText = "Skill Name"
+        tcstyle.Width = 75
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "DL"
+        tcstyle.HeaderText = "???"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "Level"
+        tcstyle.HeaderText = "Min. Damage"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "Damage"
+        tcstyle.HeaderText = "Max. Damage"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "Mana"
+        tcstyle.HeaderText = "Mana Req."
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "unk1"
+        tcstyle.HeaderText = "???"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "AG"
+        tcstyle.HeaderText = "AG Req."
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "unk2"
+        tcstyle.HeaderText = "???"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "Distance"
+        tcstyle.HeaderText = "Range"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "unk3"
+        tcstyle.HeaderText = "???"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "unk4"
+        tcstyle.HeaderText = "???"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "unk6"
+        tcstyle.HeaderText = "???"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "unk5"
+        tcstyle.HeaderText = "???"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "DWSM"
+        tcstyle.HeaderText = "???"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "Magic"
+        tcstyle.HeaderText = "Magic"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "unk7"
+        tcstyle.HeaderText = "???"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "unk8"
+        tcstyle.HeaderText = "???"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "unk9"
+        tcstyle.HeaderText = "???"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "Skill"
+        tcstyle.HeaderText = "Skill"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "DKBK"
+        tcstyle.HeaderText = "???"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "EME"
+        tcstyle.HeaderText = "???"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        tcstyle = New DataGridTextBoxColumn
+        tcstyle.MappingName = "MG"
+        tcstyle.HeaderText = "???"
+        tcstyle.Width = 30
+        tcstyle.NullText = " "
+        cstyle.GridColumnStyles.Add(tcstyle)
+
+        ' These eight fields exist only in 60-byte records, so the 52-byte layout does not show
+        ' them.
+        If fsjmp = 0 Then
+            tcstyle = New DataGridTextBoxColumn
+            tcstyle.MappingName = "unka"
+            tcstyle.HeaderText = "???"
+            tcstyle.Width = 30
+            tcstyle.NullText = " "
+            cstyle.GridColumnStyles.Add(tcstyle)
+
+            tcstyle = New DataGridTextBoxColumn
+            tcstyle.MappingName = "unkb"
+            tcstyle.HeaderText = "???"
+            tcstyle.Width = 30
+            tcstyle.NullText = " "
+            cstyle.GridColumnStyles.Add(tcstyle)
+
+            tcstyle = New DataGridTextBoxColumn
+            tcstyle.MappingName = "unkc"
+            tcstyle.HeaderText = "???"
+            tcstyle.Width = 30
+            tcstyle.NullText = " "
+            cstyle.GridColumnStyles.Add(tcstyle)
+
+            tcstyle = New DataGridTextBoxColumn
+            tcstyle.MappingName = "unkd"
+            tcstyle.HeaderText = "DW/SM"
+            tcstyle.Width = 30
+            tcstyle.NullText = " "
+            cstyle.GridColumnStyles.Add(tcstyle)
+
+            tcstyle = New DataGridTextBoxColumn
+            tcstyle.MappingName = "unke"
+            tcstyle.HeaderText = "DK/BK"
+            tcstyle.Width = 30
+            tcstyle.NullText = " "
+            cstyle.GridColumnStyles.Add(tcstyle)
+
+            tcstyle = New DataGridTextBoxColumn
+            tcstyle.MappingName = "unkf"
+            tcstyle.HeaderText = "E/ME"
+            tcstyle.Width = 30
+            tcstyle.NullText = " "
+            cstyle.GridColumnStyles.Add(tcstyle)
+
+            tcstyle = New DataGridTextBoxColumn
+            tcstyle.MappingName = "unkg"
+            tcstyle.HeaderText = "MG"
+            tcstyle.Width = 30
+            tcstyle.NullText = " "
+            cstyle.GridColumnStyles.Add(tcstyle)
+
+            tcstyle = New DataGridTextBoxColumn
+            tcstyle.MappingName = "unkh"
+            tcstyle.HeaderText = "DL"
+            tcstyle.Width = 30
+            tcstyle.NullText = " "
+            cstyle.GridColumnStyles.Add(tcstyle)
+        End If
+
+        DataGrid1.TableStyles.Add(cstyle)
+
+        System.Windows.Forms.Cursor.Current = temp
+    End Sub
+
+    Private Sub ClientSkill_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+        ' Readjust datagrid's size to fit window.
+        DataGrid1.Height = Me.Height - 75
+    End Sub
+
+    Private Sub ClientSkill_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        If k Is Nothing Then Exit Sub
+        ' If data grid has been changed then check whether
+        ' to save data to file.
+        If DataGrid1.DataSource.HasUpdates Then
+            Dim temp As Object
+            temp = System.Windows.Forms.Cursor.Current
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+            ' Grid edits live in m_Cskillfile, but k is what gets encoded. This copy must happen
+            ' before EncodeSkillBMD.
+            DataUnload()
+            If PromptToSave() Then
+                Dim path As String = filepath & filename
+                ' Encode first, then encrypt, with the same fsjmp and reclen found at load, so the
+                ' record size does not change.
+                Dim sd() As Byte = BMDFuntions.EncodeSkillBMD(k, fsjmp)
+                Dim d() As Byte = BMDFuntions.EncryptSBMD(sd, reclen, 0, fsjmp)
+                System.Windows.Forms.Cursor.Current = temp
+                If WriteLFile(path, d) Then
+                    ' FixCRC takes a path, not the bytes, so it works on the file on disk. It can
+                    ' only run after the write succeeds.
+                    If FixCRC(filepath, filename) Then
+                        MsgBox("File Saved")
+                    End If
+                End If
+            End If
+        End If
+    End Sub
+#End Region
+
+#Region "Subs"
+    ''' <summary>
+    ''' Copies row i to k(i) by position. The grid must not hold more rows than k. The unka to unkh
+    ''' fields are copied even in the 52 layout, where they are not shown.
+    ''' </summary>
+    Private Sub DataUnload()
+        ' Copy data from data grid to array.
+        Dim i As Integer
+        Dim count As Integer = m_Cskillfile.Count
+
+        For i = 0 To count - 1
+            ' Late-bound member access; this relies on Option Strict Off.
+            k(i).ID = m_Cskillfile.Item(i).ID
+            k(i).Name = m_Cskillfile.Item(i).Name
+            k(i).DL = m_Cskillfile.Item(i).DL
+            k(i).Level = m_Cskillfile.Item(i).Level
+            k(i).Damage = m_Cskillfile.Item(i).Damage
+            k(i).Mana = m_Cskillfile.Item(i).Mana
+            k(i).unk1 = m_Cskillfile.Item(i).unk1
+            k(i).AG = m_Cskillfile.Item(i).AG
+            k(i).unk2 = m_Cskillfile.Item(i).unk2
+            k(i).Distance = m_Cskillfile.Item(i).Distance
+            k(i).unk3 = m_Cskillfile.Item(i).unk3
+            k(i).unk4 = m_Cskillfile.Item(i).unk4
+            k(i).unk6 = m_Cskillfile.Item(i).unk6
+            k(i).unk5 = m_Cskillfile.Item(i).unk5
+            k(i).Skill = m_Cskillfile.Item(i).Skill
+            k(i).Magic = m_Cskillfile.Item(i).Magic
+            k(i).unk7 = m_Cskillfile.Item(i).unk7
+            k(i).unk8 = m_Cskillfile.Item(i).unk8
+            k(i).unk9 = m_Cskillfile.Item(i).unk9
+            k(i).DWSM = m_Cskillfile.Item(i).DWSM
+            k(i).DKBK = m_Cskillfile.Item(i).DKBK
+            k(i).EME = m_Cskillfile.Item(i).EME
+            k(i).MG = m_Cskillfile.Item(i).MG
+            k(i).unka = m_Cskillfile.Item(i).unka
+            k(i).unkb = m_Cskillfile.Item(i).unkb
+            k(i).unkc = m_Cskillfile.Item(i).unkc
+            k(i).unkd = m_Cskillfile.Item(i).unkd
+            k(i).unke = m_Cskillfile.Item(i).unke
+            k(i).unkf = m_Cskillfile.Item(i).unkf
+            k(i).unkg = m_Cskillfile.Item(i).unkg
+            k(i).unkh = m_Cskillfile.Item(i).unkh
+
+        Next
+    End Sub
+#End Region
+
+    Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        ' Cleared first so that closing after this save does not prompt again.
+        DataGrid1.DataSource.HasUpdates = False
+        Dim temp As Object
+        temp = System.Windows.Forms.Cursor.Current
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        DataUnload()
+        Dim path As String = filepath & filename
+        Dim sd() As Byte = BMDFuntions.EncodeSkillBMD(k, fsjmp)
+        Dim d() As Byte = BMDFuntions.EncryptSBMD(sd, reclen, 0, fsjmp)
+        System.Windows.Forms.Cursor.Current = temp
+        If WriteLFile(path, d) Then
+            If FixCRC(filepath, filename) Then
+                MsgBox("File Saved")
+            End If
+        End If
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ' Export reads from k, so pending grid edits are copied in first.
+        If DataGrid1.DataSource.HasUpdates Then DataUnload()
+        ' One output line per record, with fields in the same order as DataUnload.
+        Dim s(UBound(k)) As String
+        Dim i As Integer
+        For i = 0 To UBound(s)
+            s(i) = k(i).ID.ToString & vbTab
+            s(i) &= k(i).Name.ToString & vbTab
+            s(i) &= k(i).DL.ToString & vbTab
+            s(i) &= k(i).Level.ToString & vbTab
+            s(i) &= k(i).Damage.ToString & vbTab
+            s(i) &= k(i).Mana.ToString & vbTab
+            s(i) &= k(i).unk1.ToString & vbTab
+            s(i) &= k(i).AG.ToString & vbTab
+            s(i) &= k(i).unk2.ToString & vbTab
+            s(i) &= k(i).Distance.ToString & vbTab
+            s(i) &= k(i).unk3.ToString & vbTab
+            s(i) &= k(i).unk4.ToString & vbTab
+            s(i) &= k(i).unk6.ToString & vbTab
+            s(i) &= k(i).unk5.ToString & vbTab
+            s(i) &= k(i).Skill.ToString & vbTab
+            s(i) &= k(i).Magic.ToString & vbTab
+            s(i) &= k(i).unk7.ToString & vbTab
+            s(i) &= k(i).unk8.ToString & vbTab
+            s(i) &= k(i).unk9.ToString & vbTab
+            s(i) &= k(i).DWSM.ToString & vbTab
+            s(i) &= k(i).DKBK.ToString & vbTab
+            s(i) &= k(i).EME.ToString & vbTab
+            s(i) &= k(i).MG.ToString & vbTab
+            s(i) &= k(i).unka.ToString & vbTab
+            s(i) &= k(i).unkb.ToString & vbTab
+            s(i) &= k(i).unkc.ToString & vbTab
+            s(i) &= k(i).unkd.ToString & vbTab
+            s(i) &= k(i).unke.ToString & vbTab
+            s(i) &= k(i).unkf.ToString & vbTab
+            s(i) &= k(i).unkg.ToString & vbTab
+            ' Last field has no trailing tab.
+            s(i) &= k(i).unkh.ToString
+        Next
+        ExportSave.FileName = filename
+        ExportSave.InitialDirectory = filepath
+        If ExportSave.ShowDialog = Windows.Forms.DialogResult.OK Then
+            WriteTXTFile(ExportSave.FileName, s)
+            MsgBox("File Exported To" & vbLf & vbCr & ExportSave.FileName)
+        End If
+        DataGrid1.DataSource.HasUpdates = False
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Dim filedata As Globals.FileData
+        filedata = ChooseFile(filepath, "Skill BMD File (*.bmd) | *.bmd", "bmd")
+        ' A Nothing path is treated as no file chosen.
+        If filedata.Path Is Nothing Then Exit Sub
+        ' A separate window with its own state. It detects the chosen file's layout independently
+        ' of this one.
+        Dim f As New FenraTo.ClientSkill
+        f.filename = filedata.Name
+        f.filepath = filedata.Path
+        f.Show()
+    End Sub
+
+End Class

@@ -1,0 +1,437 @@
+Option Explicit On 
+Imports System.IO
+Public Class ServerMonster
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
+    ''' <summary>
+    ''' One parsed record per grid row, in file order. Both save paths encode this array, not the
+    ''' grid list.
+    ''' </summary>
+    Friend SRMonData() As Smon
+
+    ''' <summary>
+    ''' Joined to filepath with no separator, so filepath must already end with one. Both values
+    ''' must be set before the form loads.
+    ''' </summary>
+    Friend filename As String
+    Friend filepath As String
+    Private Sub ServerMonster_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim oldCursor As Object
+
+        oldCursor = System.Windows.Forms.Cursor.Current
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+
+        Me.Text = Appname & " - " & filename
+
+        Dim funcParameters As String
+        Dim RawTEXTData() As String
+        funcParameters = filepath & filename
+
+        RawTEXTData = CommonFunctions.ReadTXTFile(funcParameters)
+
+        SRMonData = TXTFunctions.ParseServerMonster(RawTEXTData)
+        m_Smonfile = New SmonFileGridData
+        Dim x As Integer
+        x = 0
+        ' Runs UBound + 1 times. For example, an array with UBound 9 adds ten rows, and a
+        ' zero-length array adds none.
+        For x = 0 To UBound(SRMonData)
+            m_Smonfile.Add(New SmonFileRow(SRMonData(x)))
+        Next
+        ' The table style is added after binding, and the grid matches it to the source by
+        ' MappingName.
+        DataGrid1.DataSource = m_Smonfile
+
+        Dim CommonTableStyle As New DataGridTableStyle
+        Dim ColumnStyle As DataGridTextBoxColumn
+
+        ' The grid applies this style only if MappingName equals the list name it reports for the
+        ' bound source. If it does not match, these columns are ignored and default columns are
+        ' shown instead.
+        CommonTableStyle.MappingName = "SmonFileGridData"
+
+        'Column - Index
+        ColumnStyle = New DataGridTextBoxColumn
+        ' Each MappingName must match a public property of the row objects. Columns appear in the
+        ' order they are added, and that order sets the zero-based indices the click handler
+        ' tests.
+        ColumnStyle.MappingName = "Index"
+        ColumnStyle.HeaderText = "Number"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+
+        'Column - Rate
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "Rate"
+        ColumnStyle.HeaderText = "Rate"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - Name
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "Name"
+        ColumnStyle.HeaderText = "Name"
+        ColumnStyle.Width = 100
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - Level
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "Level"
+        ColumnStyle.HeaderText = "Level"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - HP
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "HP"
+        ColumnStyle.HeaderText = "HP"
+        ColumnStyle.Width = 30
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - MP
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "MP"
+        ColumnStyle.HeaderText = "MP"
+        ColumnStyle.Width = 30
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+
+        'Column - DamMin
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "DamMin"
+        ColumnStyle.HeaderText = "Min Dmg"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - DamMax
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "DamMax"
+        ColumnStyle.HeaderText = "Max Dmg"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - Defense
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "Defense"
+        ColumnStyle.HeaderText = "Defense"
+        ColumnStyle.Width = 30
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - MDefense
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "MDefense"
+        ColumnStyle.HeaderText = "Magic Defense"
+        ColumnStyle.Width = 30
+        ' A null Magic Defense shows a blank here, where other columns show N/A. HP, MP and
+        ' Defense keep the grid's default null text.
+        ColumnStyle.NullText = " "
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - AttackRate
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "AttackRate"
+        ColumnStyle.HeaderText = "Attack Rate"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - DefenseRate
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "DefenseRate"
+        ColumnStyle.HeaderText = "Defense Rate"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - MoveRange
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "MoveRange"
+        ColumnStyle.HeaderText = "Move Range"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - AttackType
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "AttackType"
+        ColumnStyle.HeaderText = "Attack Type"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - AttackRange
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "AttackRange"
+        ColumnStyle.HeaderText = "Attack Range"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - ViewRange
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "ViewRange"
+        ColumnStyle.HeaderText = "View Range"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - MoveSpeed
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "MoveSpeed"
+        ColumnStyle.HeaderText = "Move Speed"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - AttackSpeed
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "AttackSpeed"
+        ColumnStyle.HeaderText = "Attack Speed"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - RegenTime
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "RegenTime"
+        ColumnStyle.HeaderText = "Regen Time"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - Attrib
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "Attrib"
+        ColumnStyle.HeaderText = "Attribute"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - ItemRate
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "ItemRate"
+        ColumnStyle.HeaderText = "Item Rate"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - Money
+        ColumnStyle = New DataGridTextBoxColumn
+        ' Bound to MoneyRate but labelled Zen Rate, so renaming the property means changing the
+        ' MappingName, not the header.
+        ColumnStyle.MappingName = "MoneyRate"
+        ColumnStyle.HeaderText = "Zen Rate"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - MaxItemLevel
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "MaxItemLevel"
+        ColumnStyle.HeaderText = "Max Item"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - DWind
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "DWind"
+        ColumnStyle.HeaderText = "Resist Wind"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - DPoi 
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "DPoi"
+        ColumnStyle.HeaderText = "Resist Poison"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - DIce 
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "DIce"
+        ColumnStyle.HeaderText = "Resist Ice"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - DLight
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "DLight"
+        ColumnStyle.HeaderText = "Resist Lightning"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+        'Column - DFire
+        ColumnStyle = New DataGridTextBoxColumn
+        ColumnStyle.MappingName = "DFire"
+        ColumnStyle.HeaderText = "Resist Fire"
+        ColumnStyle.Width = 30
+        ColumnStyle.NullText = "N/A"
+        CommonTableStyle.GridColumnStyles.Add(ColumnStyle)
+
+
+        DataGrid1.TableStyles.Add(CommonTableStyle)
+
+        System.Windows.Forms.Cursor.Current = CType(oldCursor, System.Windows.Forms.Cursor)
+    End Sub
+
+    Private Sub ServerMonster_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+        ' Me.Height is the outer height, including the title bar and borders, so the 75 pixels
+        ' also leave room for the bottom-anchored Save button.
+        DataGrid1.Height = Me.Height - 75
+    End Sub
+
+    ''' <summary>
+    ''' Asks to save only when the bound list reports updates. e.Cancel is never set, so the form
+    ''' closes whether the user saves, declines, or the write returns False.
+    ''' </summary>
+    Private Sub ServerMonster_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        Dim RawTEXTData() As String
+        Dim oldCursor As Object
+        ' DataSource is typed Object, so HasUpdates is resolved late-bound, and the bound list
+        ' must expose that member.
+        If DataGrid1.DataSource.HasUpdates Then
+            oldCursor = System.Windows.Forms.Cursor.Current
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+            ' Grid edits are copied into SRMonData before the prompt, so that the encoder sees
+            ' them if the user chooses to save.
+            DataUnload()
+
+            If CommonFunctions.PromptToSave() Then
+                Dim funcParameters As String
+                funcParameters = filepath & filename
+
+                ' Encodes the array after DataUnload, so the file reflects the grid as it was when
+                ' closing.
+                RawTEXTData = TXTFunctions.EncodeServerMonster(SRMonData, "")
+                System.Windows.Forms.Cursor.Current = CType(oldCursor, System.Windows.Forms.Cursor)
+                ' The message appears only when WriteTXTFile returns True.
+                If CommonFunctions.WriteTXTFile(funcParameters, RawTEXTData) Then MsgBox("File Saved")
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Copies every grid row back into SRMonData by position, so row x of the bound list must stay
+    ''' the record at SRMonData(x), and the list must never hold more rows than the array.
+    ''' </summary>
+    Private Sub DataUnload()
+        Dim x As Integer
+
+        For x = 0 To CType(m_Smonfile, IList).Count - 1
+            ' Each read goes through Object, so it is late-bound: property names are resolved by
+            ' name only at run time, and a name the row type lacks still compiles and fails only
+            ' when this runs.
+            SRMonData(x).Index = CType(CType(m_Smonfile, IList)(x), Object).Index
+            SRMonData(x).Rate = CType(CType(m_Smonfile, IList)(x), Object).Rate
+            SRMonData(x).Name = CType(CType(m_Smonfile, IList)(x), Object).Name
+            SRMonData(x).Level = CType(CType(m_Smonfile, IList)(x), Object).Level
+            SRMonData(x).HP = CType(CType(m_Smonfile, IList)(x), Object).HP
+            SRMonData(x).MP = CType(CType(m_Smonfile, IList)(x), Object).MP
+            SRMonData(x).DamMin = CType(CType(m_Smonfile, IList)(x), Object).DamMin
+            SRMonData(x).DamMax = CType(CType(m_Smonfile, IList)(x), Object).DamMax
+            SRMonData(x).Defense = CType(CType(m_Smonfile, IList)(x), Object).Defense
+            SRMonData(x).MDefense = CType(CType(m_Smonfile, IList)(x), Object).MDefense
+            SRMonData(x).AttackRate = CType(CType(m_Smonfile, IList)(x), Object).AtackRate
+            SRMonData(x).DefenseRate = CType(CType(m_Smonfile, IList)(x), Object).DefenseRate
+            SRMonData(x).MoveRange = CType(CType(m_Smonfile, IList)(x), Object).MoveRange
+            SRMonData(x).AttackType = CType(CType(m_Smonfile, IList)(x), Object).AttackType
+            SRMonData(x).AttackRange = CType(CType(m_Smonfile, IList)(x), Object).AttackRange
+            SRMonData(x).ViewRange = CType(CType(m_Smonfile, IList)(x), Object).ViewRange
+            SRMonData(x).MoveSpeed = CType(CType(m_Smonfile, IList)(x), Object).MoveSpeed
+            SRMonData(x).AttackSpeed = CType(CType(m_Smonfile, IList)(x), Object).AttackSpeed
+            SRMonData(x).RegenTime = CType(CType(m_Smonfile, IList)(x), Object).RegenTime
+            SRMonData(x).Attrib = CType(CType(m_Smonfile, IList)(x), Object).Attrib
+            SRMonData(x).ItemRate = CType(CType(m_Smonfile, IList)(x), Object).ItemRate
+            SRMonData(x).MoneyRate = CType(CType(m_Smonfile, IList)(x), Object).MoneyRate
+            SRMonData(x).MaxItemLevel = CType(CType(m_Smonfile, IList)(x), Object).MaxItemLevel
+            SRMonData(x).DWind = CType(CType(m_Smonfile, IList)(x), Object).DWind
+            SRMonData(x).DPoi = CType(CType(m_Smonfile, IList)(x), Object).DPoi
+            SRMonData(x).DIce = CType(CType(m_Smonfile, IList)(x), Object).DIce
+            SRMonData(x).DLight = CType(CType(m_Smonfile, IList)(x), Object).DLight
+            SRMonData(x).DFire = CType(CType(m_Smonfile, IList)(x), Object).DFire
+        Next
+
+    End Sub
+
+    ' Allows updating bool cells with a single click, rather than needing a double click
+    Dim afterCurrentCellChanged As Boolean
+    ''' <summary>
+    ''' Toggles a Boolean cell with one click. It fires only when this click also moved the current
+    ''' cell, landed on a cell within the bound rows, and is in one of the listed columns.
+    ''' </summary>
+    Private Sub DataGrid1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid1.Click
+        Dim p As System.Drawing.Point = DataGrid1.PointToClient(System.Windows.Forms.Control.MousePosition)
+        Dim hti As DataGrid.HitTestInfo = DataGrid1.HitTest(p)
+
+        ' Zero-based indices into the displayed column order, not property names.
+        Const COLUMN_ALLOWBUY As Integer = 4
+        Const COLUMN_ALLOWSELL As Integer = 5
+        Const COLUMN_ENABLED As Integer = 6
+
+        Dim bm As BindingManagerBase = BindingContext(DataGrid1.DataSource, DataGrid1.DataMember)
+
+        ' Debug.WriteLine is compiled only into builds that define DEBUG.
+        Debug.WriteLine(hti.Row.ToString & "(" & bm.Count & "), " & hti.Column.ToString & ", " & hti.Type.ToString)
+
+        ' Checking hti.Row < bm.Count keeps clicks on the empty new-row line at the bottom from
+        ' being toggled.
+        If afterCurrentCellChanged AndAlso hti.Row < bm.Count AndAlso hti.Type = DataGrid.HitTestType.Cell AndAlso (hti.Column = COLUMN_ALLOWBUY Or hti.Column = COLUMN_ALLOWSELL Or hti.Column = COLUMN_ENABLED) Then
+            ' The cell must hold a value convertible to Boolean, or the CType conversion throws.
+            DataGrid1.Item(hti.Row, hti.Column) = CType(Not CType(DataGrid1.Item(hti.Row, hti.Column), Boolean), Object)
+        End If
+
+        ' Reset after every click, so only the click that changes the current cell can toggle.
+        ' Later clicks on the same cell edit it normally.
+        afterCurrentCellChanged = False
+    End Sub
+
+    Private Sub DataGrid1_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGrid1.CurrentCellChanged
+        ' When a click moves to another cell, this fires before Click and marks that click.
+        afterCurrentCellChanged = True
+    End Sub
+
+    ''' <summary>
+    ''' The list bound to the grid. DataUnload reads edited values back from it.
+    ''' </summary>
+    Private m_Smonfile As System.ComponentModel.IBindingList
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        Dim RawTEXTData() As String
+        ' Cleared before writing, so closing afterwards does not ask again unless further edits
+        ' set it.
+        DataGrid1.DataSource.HasUpdates = False
+
+        Dim oldCursor As Object
+        oldCursor = System.Windows.Forms.Cursor.Current
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        DataUnload()
+
+        Dim funcParameters As String
+        funcParameters = filepath & filename
+
+        RawTEXTData = TXTFunctions.EncodeServerMonster(SRMonData, "")
+        System.Windows.Forms.Cursor.Current = CType(oldCursor, System.Windows.Forms.Cursor)
+        If CommonFunctions.WriteTXTFile(funcParameters, RawTEXTData) Then MsgBox("File Saved")
+    End Sub
+
+End Class
