@@ -159,6 +159,13 @@ Public Module CommonFunctions
         Return (1)
     End Function
 
+    ''' <summary>
+    ''' Turns every tab into a space, so that the table parsers can split a line on spaces.
+    ''' </summary>
+    Function CVTTabs(ByVal line As String) As String
+        Return Replace(line, Chr(9), " ")
+    End Function
+
     Function GetFileInfo(ByVal filename As String) As System.IO.FileInfo
         Dim info As New System.IO.FileInfo(filename)
         Return info

@@ -1,0 +1,136 @@
+''' <summary>
+''' Empty placeholder forms for the editors that frmMain opens and that are not written yet. Each
+''' issue that writes the real class removes its placeholder here.
+''' </summary>
+Public Class About
+    Inherits System.Windows.Forms.Form
+End Class
+
+Public Class ClientCredit
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ClientDialog
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ClientFilter
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ClientGate
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ClientItem
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ClientItemOption
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ClientItemType
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ClientMobSkill
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ClientMover
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ClientQuest
+    Inherits System.Windows.Forms.Form
+End Class
+
+Public Class ClientSerial
+    Inherits System.Windows.Forms.Form
+End Class
+
+Public Class ClientSkill
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ClientSlide
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ClientText
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class EventBag
+    Inherits System.Windows.Forms.Form
+End Class
+
+Public Class MyGSFunDLLCmd
+    Inherits System.Windows.Forms.Form
+End Class
+
+Public Class MyGSFunDllWarp
+    Inherits System.Windows.Forms.Form
+End Class
+
+Public Class ServerGate
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ServerItem
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ServerMItem
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ServerMonster
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ServerMSB
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ServerMSkill
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ServerQuest
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ServerSkill
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class ServerWTF
+    Inherits System.Windows.Forms.Form
+    Friend filename As String, filepath As String
+End Class
+
+Public Class Shop
+    Inherits System.Windows.Forms.Form
+End Class

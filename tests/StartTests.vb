@@ -1,0 +1,181 @@
+Imports Microsoft.Win32
+
+''' <summary>
+''' The main window, Preferences, the GameServer editor and the client table checksum.
+''' </summary>
+Public Class StartTests
+
+    Private Shared Function SettingsKey() As RegistryKey
+        Return Registry.LocalMachine.CreateSubKey("SOFTWARE\VeldaRen")
+    End Function
+
+    ''' <summary>
+    ''' Runs a test with the stored settings put back afterwards.
+    ''' </summary>
+    Private Shared Sub KeepingSettings(ByVal test As Action)
+        Dim names() As String = {"Serverpath", "Clientpath", "UserLang", "ClientTest"}
+        Dim saved As New Dictionary(Of String, Object)
+        Using key = SettingsKey()
+            For Each n In names
+                saved(n) = key.GetValue(n)
+            Next
+        End Using
+        Try
+            test()
+        Finally
+            Using key = SettingsKey()
+                For Each n In names
+                    If saved(n) Is Nothing Then key.DeleteValue(n, False) Else key.SetValue(n, saved(n))
+                Next
+            End Using
+        End Try
+    End Sub
+
+    Friend Shared Function OpenedForm(Of T As Form)() As T
+        For Each f As Form In Application.OpenForms
+            If TypeOf f Is T Then Return f
+        Next
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub MainWindowReadsSettingsAndShowsMenus()
+        KeepingSettings(
+            Sub()
+                Using key = SettingsKey()
+                    key.SetValue("Serverpath", "/tmp/srv")
+                    key.SetValue("ClientTest", 1)
+                End Using
+                Using main As New FenraTo.frmMain
+                    main.Show()
+                    Assert.Equal("FenraTo", main.Text)
+                    Assert.Equal("/tmp/srv", FenraTo.ServerPath)
+                    Assert.Equal(1, FenraTo.ClientTestVersion)
+                    Assert.True(main.Menu.MenuItems.Count > 3)
+                End Using
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PreferencesOkStoresAndCancelDoesNot()
+        KeepingSettings(
+            Sub()
+                Using dlg As New FenraTo.frmConfig
+                    dlg.Show()
+                    dlg.Controls.Find("ConfigServerPath", True)(0).Text = "/tmp/server1"
+                    dlg.Controls.Find("ConfigClientPath", True)(0).Text = "/tmp/client1"
+                    dlg.cbLang.Text = "Eng"
+                    dlg.Button3.PerformClick()
+                End Using
+                Assert.Equal("/tmp/server1", FenraTo.ServerPath)
+                Assert.Equal("Eng", FenraTo.UserLang)
+                Using key = SettingsKey()
+                    Assert.Equal("/tmp/server1", key.GetValue("Serverpath"))
+                    Assert.Equal("/tmp/client1", key.GetValue("Clientpath"))
+                    Assert.Equal("Eng", key.GetValue("UserLang"))
+                End Using
+
+                Using dlg As New FenraTo.frmConfig
+                    dlg.Show()
+                    dlg.Controls.Find("ConfigServerPath", True)(0).Text = "/tmp/server2"
+                    dlg.cbLang.Text = "Jap"
+                    dlg.Button4.PerformClick()
+                End Using
+                Assert.Equal("/tmp/server1", FenraTo.ServerPath)
+                Assert.Equal("Eng", FenraTo.UserLang)
+                Using key = SettingsKey()
+                    Assert.Equal("/tmp/server1", key.GetValue("Serverpath"))
+                    Assert.Equal("Eng", key.GetValue("UserLang"))
+                End Using
+            End Sub)
+    End Sub
+
+    Private Const Base As Integer = &H80018
+    Private Const BloodCastle As Integer = &H112E30
+
+    Private Shared Sub PutInteger(ByVal fb() As Byte, ByVal offset As Integer, ByVal value As Integer)
+        BitConverter.GetBytes(value).CopyTo(fb, offset)
+    End Sub
+
+    ''' <summary>
+    ''' Opens the GameServer editor from the main window's menu on ServerPath\GameServer\GameServer.exe.
+    ''' </summary>
+    Private Shared Function OpenGameServer(ByVal fb() As Byte) As FenraTo.GSEdit
+        Dim folder As String = Dialogs.TempFolder()
+        IO.Directory.CreateDirectory(IO.Path.Combine(folder, "GameServer"))
+        IO.File.WriteAllBytes(IO.Path.Combine(folder, "GameServer", "GameServer.exe"), fb)
+        Using main As New FenraTo.frmMain
+            main.Show()
+            FenraTo.ServerPath = folder
+            main.menuGSEdit.PerformClick()
+        End Using
+        Return OpenedForm(Of FenraTo.GSEdit)()
+    End Function
+
+    <Fact>
+    Public Sub GameServerShowsAndSavesValues()
+        Dim fb(BloodCastle + &H100) As Byte
+        Dim pattern() As Byte = {&HCD, &H1, &H0, &H0, &H75, &HC, &HC7, &H45, &HF0}
+        pattern.CopyTo(fb, Base)
+        PutInteger(fb, Base + 9, 1234567)
+        For Each offset In {Base - 156787, Base - 120291, Base + 41618, Base + 93564}
+            PutInteger(fb, offset, 400)
+        Next
+        fb(Base - 354395) = 15
+        PutInteger(fb, BloodCastle + 8, 13)
+
+        Dim path As String = Nothing
+        Using answers As New Dialogs
+            Dim editor = OpenGameServer(fb)
+            path = IO.Path.Combine(FenraTo.ServerPath, "GameServer", "GameServer.exe")
+            Assert.Equal("97d", editor.txtGSVersion.Text)
+            Assert.Equal("1234567", editor.txtBless.Text)
+            Assert.Equal("400", editor.txtMaxLvl.Text)
+            Assert.Equal("15", editor.txtDS1Max.Text)
+            Assert.Equal("13", editor.txtMGBC1Min.Text)
+
+            editor.txtBless.Text = "7654321"
+            editor.txtDS1Max.Text = "20"
+            editor.btnSave.PerformClick()
+            Assert.Contains("GameServer Updated", answers.Texts)
+            editor.Close()
+            editor.Dispose()
+        End Using
+        Dim saved() As Byte = IO.File.ReadAllBytes(path)
+        Assert.Equal(7654321, BitConverter.ToInt32(saved, Base + 9))
+        Assert.Equal(20, saved(Base - 354395))
+        Assert.Equal(400, BitConverter.ToInt32(saved, Base + 93564))
+        Assert.Equal(fb, IO.File.ReadAllBytes(path & ".bak"))
+    End Sub
+
+    <Fact>
+    Public Sub GameServerWithoutPatternIsRefused()
+        Dim fb(4000) As Byte
+        Using answers As New Dialogs
+            Dim editor = OpenGameServer(fb)
+            Assert.Contains("GameServer is either Packed or Corrupt", answers.Texts)
+            Assert.False(editor.btnSave.Enabled)
+            editor.Close()
+            editor.Dispose()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FixCRCWritesTheChecksumOfTheRest()
+        Dim folder As String = Dialogs.TempFolder() & "/"
+        Dim data(103) As Byte
+        Call New Random(7).NextBytes(data)
+        IO.File.WriteAllBytes(folder & "Skill.bmd", data)
+
+        Assert.True(FenraTo.FixCRC(folder, "Skill.bmd"))
+
+        Dim fixedFile() As Byte = IO.File.ReadAllBytes(folder & "Skill.bmd")
+        Dim rest(99) As Byte
+        Array.Copy(data, rest, 100)
+        Assert.Equal(rest, fixedFile.Take(100).ToArray())
+        Dim crc As New FenraTo.ValrerelCRC
+        Assert.Equal(crc.GetECRCArray("Skill.bmd", rest), fixedFile.Skip(100).ToArray())
+        Assert.Equal(BitConverter.ToUInt32(fixedFile, 100).ToString("X8"), crc.GetECRC(folder, "Skill.bmd", rest))
+        Assert.NotEqual(crc.GetECRC(folder, "Skill.bmd", rest), crc.GetECRC(folder, "Item.bmd", rest))
+    End Sub
+End Class
