@@ -31,13 +31,6 @@ Public Class StartTests
         End Try
     End Sub
 
-    Friend Shared Function OpenedForm(Of T As Form)() As T
-        For Each f As Form In Application.OpenForms
-            If TypeOf f Is T Then Return f
-        Next
-        Return Nothing
-    End Function
-
     <Fact>
     Public Sub MainWindowReadsSettingsAndShowsMenus()
         KeepingSettings(
@@ -104,12 +97,8 @@ Public Class StartTests
         Dim folder As String = Dialogs.TempFolder()
         IO.Directory.CreateDirectory(IO.Path.Combine(folder, "GameServer"))
         IO.File.WriteAllBytes(IO.Path.Combine(folder, "GameServer", "GameServer.exe"), fb)
-        Using main As New FenraTo.frmMain
-            main.Show()
-            FenraTo.ServerPath = folder
-            main.menuGSEdit.PerformClick()
-        End Using
-        Return OpenedForm(Of FenraTo.GSEdit)()
+        FenraTo.ServerPath = folder
+        Return Dialogs.OpenFromMenu(Of FenraTo.GSEdit)(Function(main) main.menuGSEdit)
     End Function
 
     <Fact>
