@@ -57,13 +57,14 @@ Public Module CommonFunctions
 
         ' On Error Resume Next stays active for the rest of the function. A failed move, such as
         ' when the .bak already exists, is skipped silently, and so is any later open or write
-        ' error.
+        ' error. A file left by a failed move is deleted, as Binary mode would not shorten it.
         If info.Exists() Then
             'always create backup of file
             On Error Resume Next
             System.IO.File.Move(filename, filename + ".bak")
         End If
 
+        System.IO.File.Delete(filename)
         FileOpen(1, filename, OpenMode.Binary)
         For position = 1 To length
             FilePut(1, (Mid(filedata, position, 1)))

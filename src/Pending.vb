@@ -106,11 +106,6 @@ Public Class ServerMonster
     Friend filename As String, filepath As String
 End Class
 
-Public Class ServerMSB
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
 Public Class ServerMSkill
     Inherits System.Windows.Forms.Form
     Friend filename As String, filepath As String
@@ -122,11 +117,6 @@ Public Class ServerQuest
 End Class
 
 Public Class ServerSkill
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class ServerWTF
     Inherits System.Windows.Forms.Form
     Friend filename As String, filepath As String
 End Class
