@@ -2,10 +2,6 @@
 ''' Empty placeholder forms for the editors that frmMain opens and that are not written yet. Each
 ''' issue that writes the real class removes its placeholder here.
 ''' </summary>
-Public Class About
-    Inherits System.Windows.Forms.Form
-End Class
-
 Public Class ClientCredit
     Inherits System.Windows.Forms.Form
     Friend filename As String, filepath As String
@@ -75,14 +71,6 @@ Public Class ClientText
 End Class
 
 Public Class EventBag
-    Inherits System.Windows.Forms.Form
-End Class
-
-Public Class MyGSFunDLLCmd
-    Inherits System.Windows.Forms.Form
-End Class
-
-Public Class MyGSFunDllWarp
     Inherits System.Windows.Forms.Form
 End Class
 
