@@ -15,7 +15,12 @@ Public Class Dialogs
     Public OtherDialog As Action(Of Form)
     Private ReadOnly handled As New HashSet(Of Form)
 
+    ''' <summary>
+    ''' Under Mono a form closed while a Validating handler throws (GSEdit on a packed file) leaves
+    ''' a message that ends the next modal loop at once; it is handled here first.
+    ''' </summary>
     Public Sub New()
+        Application.DoEvents()
         Timer.Start()
     End Sub
 

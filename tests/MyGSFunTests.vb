@@ -6,14 +6,6 @@ Public Class MyGSFunTests
     Private Const Filler As Integer = 64
 
     ''' <summary>
-    ''' Under Mono a form closed while a Validating handler throws (an earlier test's GSEdit does)
-    ''' leaves a message that ends the next modal loop at once; it is handled here first.
-    ''' </summary>
-    Public Sub New()
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>
     ''' Writes ServerPath\GameServer\MyGSFun.DLL in a new ServerPath: filler bytes, count command
     ''' slots of slot bytes ("/c1", "/c2", ...), three 28-byte warp records ("warp1" on map 1 at
     ''' 101, 201 and so on), an empty warp record and filler again. Returns the file's bytes.
