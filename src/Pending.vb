@@ -91,17 +91,7 @@ Public Class ServerGate
     Friend filename As String, filepath As String
 End Class
 
-Public Class ServerItem
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
 Public Class ServerMItem
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class ServerMonster
     Inherits System.Windows.Forms.Form
     Friend filename As String, filepath As String
 End Class
@@ -112,11 +102,6 @@ Public Class ServerMSB
 End Class
 
 Public Class ServerMSkill
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class ServerQuest
     Inherits System.Windows.Forms.Form
     Friend filename As String, filepath As String
 End Class

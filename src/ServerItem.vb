@@ -584,3 +584,22 @@ Public Class SItemFileRow
 
 
 End Class
+
+''' <summary>
+''' The grid's list of SItemFileRow. HasUpdates turns True when a row edit is committed; the form
+''' sets it False on save.
+''' </summary>
+Public Class SItemFileGridData
+    Inherits BindingList(Of SItemFileRow)
+    Public HasUpdates As Boolean
+
+    Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As SItemFileRow)
+        item.Parent = Me
+        MyBase.InsertItem(index, item)
+    End Sub
+
+    ' Tells the grid that the row's values changed.
+    Friend Sub SItemFileRowChanged(ByVal row As SItemFileRow)
+        ResetItem(IndexOf(row))
+    End Sub
+End Class

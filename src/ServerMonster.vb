@@ -352,7 +352,7 @@ Public Class ServerMonster
             SRMonData(x).DamMax = CType(CType(m_Smonfile, IList)(x), Object).DamMax
             SRMonData(x).Defense = CType(CType(m_Smonfile, IList)(x), Object).Defense
             SRMonData(x).MDefense = CType(CType(m_Smonfile, IList)(x), Object).MDefense
-            SRMonData(x).AttackRate = CType(CType(m_Smonfile, IList)(x), Object).AtackRate
+            SRMonData(x).AttackRate = CType(CType(m_Smonfile, IList)(x), Object).AttackRate
             SRMonData(x).DefenseRate = CType(CType(m_Smonfile, IList)(x), Object).DefenseRate
             SRMonData(x).MoveRange = CType(CType(m_Smonfile, IList)(x), Object).MoveRange
             SRMonData(x).AttackType = CType(CType(m_Smonfile, IList)(x), Object).AttackType
@@ -434,4 +434,275 @@ Public Class ServerMonster
         If CommonFunctions.WriteTXTFile(funcParameters, RawTEXTData) Then MsgBox("File Saved")
     End Sub
 
+End Class
+
+''' <summary>
+''' The grid's list of SmonFileRow. HasUpdates turns True when a row edit is committed; the form
+''' sets it False on save.
+''' </summary>
+Public Class SmonFileGridData
+    Inherits System.ComponentModel.BindingList(Of SmonFileRow)
+    Public HasUpdates As Boolean
+
+    Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As SmonFileRow)
+        item.Parent = Me
+        MyBase.InsertItem(index, item)
+    End Sub
+End Class
+
+''' <summary>
+''' Wraps one Smon for the grid, as SItemFileRow wraps an Sitem.
+''' </summary>
+Public Class SmonFileRow
+    Implements System.ComponentModel.IEditableObject
+    Public Parent As SmonFileGridData
+    Private m_MyData As Smon
+    Private m_BackupData As Smon
+    Private m_Editing As Boolean
+
+    Public Property Index() As Integer
+        Get
+            Return m_MyData.Index
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.Index = Value
+        End Set
+    End Property
+    Public Property Rate() As Integer
+        Get
+            Return m_MyData.Rate
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.Rate = Value
+        End Set
+    End Property
+    Public Property Name() As String
+        Get
+            Return m_MyData.Name
+        End Get
+        Set(ByVal Value As String)
+            m_MyData.Name = Value
+        End Set
+    End Property
+    Public Property Level() As Integer
+        Get
+            Return m_MyData.Level
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.Level = Value
+        End Set
+    End Property
+    Public Property HP() As Integer
+        Get
+            Return m_MyData.HP
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.HP = Value
+        End Set
+    End Property
+    Public Property MP() As Integer
+        Get
+            Return m_MyData.MP
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.MP = Value
+        End Set
+    End Property
+    Public Property DamMin() As Integer
+        Get
+            Return m_MyData.DamMin
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.DamMin = Value
+        End Set
+    End Property
+    Public Property DamMax() As Integer
+        Get
+            Return m_MyData.DamMax
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.DamMax = Value
+        End Set
+    End Property
+    Public Property Defense() As Integer
+        Get
+            Return m_MyData.Defense
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.Defense = Value
+        End Set
+    End Property
+    Public Property MDefense() As Integer
+        Get
+            Return m_MyData.MDefense
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.MDefense = Value
+        End Set
+    End Property
+    Public Property AttackRate() As Integer
+        Get
+            Return m_MyData.AttackRate
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.AttackRate = Value
+        End Set
+    End Property
+    Public Property DefenseRate() As Integer
+        Get
+            Return m_MyData.DefenseRate
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.DefenseRate = Value
+        End Set
+    End Property
+    Public Property MoveRange() As Integer
+        Get
+            Return m_MyData.MoveRange
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.MoveRange = Value
+        End Set
+    End Property
+    Public Property AttackType() As Integer
+        Get
+            Return m_MyData.AttackType
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.AttackType = Value
+        End Set
+    End Property
+    Public Property AttackRange() As Integer
+        Get
+            Return m_MyData.AttackRange
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.AttackRange = Value
+        End Set
+    End Property
+    Public Property ViewRange() As Integer
+        Get
+            Return m_MyData.ViewRange
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.ViewRange = Value
+        End Set
+    End Property
+    Public Property MoveSpeed() As Integer
+        Get
+            Return m_MyData.MoveSpeed
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.MoveSpeed = Value
+        End Set
+    End Property
+    Public Property AttackSpeed() As Integer
+        Get
+            Return m_MyData.AttackSpeed
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.AttackSpeed = Value
+        End Set
+    End Property
+    Public Property RegenTime() As Integer
+        Get
+            Return m_MyData.RegenTime
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.RegenTime = Value
+        End Set
+    End Property
+    Public Property Attrib() As Integer
+        Get
+            Return m_MyData.Attrib
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.Attrib = Value
+        End Set
+    End Property
+    Public Property ItemRate() As Integer
+        Get
+            Return m_MyData.ItemRate
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.ItemRate = Value
+        End Set
+    End Property
+    Public Property MoneyRate() As Integer
+        Get
+            Return m_MyData.MoneyRate
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.MoneyRate = Value
+        End Set
+    End Property
+    Public Property MaxItemLevel() As Integer
+        Get
+            Return m_MyData.MaxItemLevel
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.MaxItemLevel = Value
+        End Set
+    End Property
+    Public Property DWind() As Integer
+        Get
+            Return m_MyData.DWind
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.DWind = Value
+        End Set
+    End Property
+    Public Property DPoi() As Integer
+        Get
+            Return m_MyData.DPoi
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.DPoi = Value
+        End Set
+    End Property
+    Public Property DIce() As Integer
+        Get
+            Return m_MyData.DIce
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.DIce = Value
+        End Set
+    End Property
+    Public Property DLight() As Integer
+        Get
+            Return m_MyData.DLight
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.DLight = Value
+        End Set
+    End Property
+    Public Property DFire() As Integer
+        Get
+            Return m_MyData.DFire
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.DFire = Value
+        End Set
+    End Property
+    Public Sub New(ByVal record As Smon)
+        m_MyData = record
+    End Sub
+    Public Sub BeginEdit() Implements System.ComponentModel.IEditableObject.BeginEdit
+        If Not m_Editing Then
+            m_BackupData = m_MyData
+            m_Editing = True
+        End If
+    End Sub
+    Public Sub CancelEdit() Implements System.ComponentModel.IEditableObject.CancelEdit
+        If m_Editing Then
+            m_MyData = m_BackupData
+            m_Editing = False
+        End If
+    End Sub
+    Public Sub EndEdit() Implements System.ComponentModel.IEditableObject.EndEdit
+        If m_Editing Then
+            Parent.HasUpdates = True
+        End If
+        m_Editing = False
+    End Sub
 End Class

@@ -46,12 +46,22 @@ Public Class ServerQuest
         If hasupdates = True Then
             If CommonFunctions.PromptToSave() = True Then
                 arrinput = TXTFunctions.EncodeServerQuest(SQ)
-                If CommonFunctions.WriteTXTFile(Me.filepath & Me.filename, arrinput) = True Then
+                If CommonFunctions.WriteTXTFile(Me.filepath & Me.filename, arrinput) Then
                     MsgBox(Me.filename & " Saved")
                 End If
             End If
         End If
     End Sub
+
+    ''' <summary>
+    ''' Mono validates every field when the form closes (.NET only the active one), so this leaves
+    ''' out the fields with nothing behind them: all of them when no quest is selected, and the
+    ''' disabled params or requires of a quest that has none.
+    ''' </summary>
+    Public Overrides Function ValidateChildren() As Boolean
+        If QuestList.SelectedItems.Count = 0 Then Return True
+        Return ValidateChildren(ValidationConstraints.Enabled)
+    End Function
 
     Private Sub LoadQuestData()
         ' Every slot in the parsed array gets a row, including slots the file left empty.
@@ -545,7 +555,7 @@ Public Class ServerQuest
         Dim arrinput() As String
         ' This writes the whole array whether or not anything changed.
         arrinput = TXTFunctions.EncodeServerQuest(SQ)
-        If CommonFunctions.WriteTXTFile(Me.filepath & Me.filename, arrinput) = True Then
+        If CommonFunctions.WriteTXTFile(Me.filepath & Me.filename, arrinput) Then
             MsgBox(Me.filename & " Saved")
         End If
         ' Close raises the Closing handler, which checks hasupdates again.
