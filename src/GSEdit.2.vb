@@ -34,6 +34,14 @@ Partial Public Class GSEdit
         Cursor.Current = Cursors.Default
     End Sub
     ''' <summary>
+    ''' Mono validates every field when the form closes (.NET only the active one); the level boxes
+    ''' that the Validating handlers read hold no numbers unless a known version was loaded.
+    ''' </summary>
+    Public Overrides Function ValidateChildren() As Boolean
+        If baseoffset <> &H80018 And baseoffset <> &H7F418 Then Return True
+        Return MyBase.ValidateChildren()
+    End Function
+    ''' <summary>
     ''' Reads from fb, not the file, so values already written into fb by the Set methods reappear
     ''' here.
     ''' </summary>

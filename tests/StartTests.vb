@@ -140,6 +140,9 @@ Public Class StartTests
     <Fact>
     Public Sub GameServerWithoutPatternIsRefused()
         Dim fb(4000) As Byte
+        Dim errors As New List(Of Exception)
+        Dim onError As Threading.ThreadExceptionEventHandler = Sub(s, e) errors.Add(e.Exception)
+        AddHandler Application.ThreadException, onError
         Using answers As New Dialogs
             Dim editor = OpenGameServer(fb)
             Assert.Contains("GameServer is either Packed or Corrupt", answers.Texts)
@@ -147,6 +150,8 @@ Public Class StartTests
             editor.Close()
             editor.Dispose()
         End Using
+        RemoveHandler Application.ThreadException, onError
+        Assert.Empty(errors)
     End Sub
 
     <Fact>
