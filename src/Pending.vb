@@ -55,10 +55,6 @@ Public Class ClientQuest
     Inherits System.Windows.Forms.Form
 End Class
 
-Public Class ClientSerial
-    Inherits System.Windows.Forms.Form
-End Class
-
 Public Class ClientSkill
     Inherits System.Windows.Forms.Form
     Friend filename As String, filepath As String
