@@ -498,3 +498,383 @@ Public Class ClientItemOption
         frmalternate.Show()
     End Sub
 End Class
+
+''' <summary>
+''' The grid rows of ClientItemOption, one a CIOption record; the property names are the grid's
+''' column MappingNames.
+''' </summary>
+Public Class CIOptionFileGridData
+    Inherits ClientTableGridData(Of CIOption, CIOptionFileRow)
+End Class
+
+Public Class CIOptionFileRow
+    Inherits ClientTableRow(Of CIOption)
+
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal record As CIOption)
+        m_MyData = record
+    End Sub
+
+    Public Property ID() As Integer
+        Get
+            Return m_MyData.ID
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.ID = Value
+        End Set
+    End Property
+    Public Property name() As String
+        Get
+            Return m_MyData.name
+        End Get
+        Set(ByVal Value As String)
+            m_MyData.name = Value
+        End Set
+    End Property
+    Public Property bytea() As Byte
+        Get
+            Return m_MyData.bytea
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.bytea = Value
+        End Set
+    End Property
+    Public Property byteb() As Byte
+        Get
+            Return m_MyData.byteb
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteb = Value
+        End Set
+    End Property
+    Public Property bytec() As Byte
+        Get
+            Return m_MyData.bytec
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.bytec = Value
+        End Set
+    End Property
+    Public Property byted() As Byte
+        Get
+            Return m_MyData.byted
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byted = Value
+        End Set
+    End Property
+    Public Property bytee() As Byte
+        Get
+            Return m_MyData.bytee
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.bytee = Value
+        End Set
+    End Property
+    Public Property bytef() As Byte
+        Get
+            Return m_MyData.bytef
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.bytef = Value
+        End Set
+    End Property
+    Public Property byteg() As Byte
+        Get
+            Return m_MyData.byteg
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteg = Value
+        End Set
+    End Property
+    Public Property byteh() As Byte
+        Get
+            Return m_MyData.byteh
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteh = Value
+        End Set
+    End Property
+    Public Property bytei() As Byte
+        Get
+            Return m_MyData.bytei
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.bytei = Value
+        End Set
+    End Property
+    Public Property bytej() As Byte
+        Get
+            Return m_MyData.bytej
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.bytej = Value
+        End Set
+    End Property
+    Public Property bytek() As Byte
+        Get
+            Return m_MyData.bytek
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.bytek = Value
+        End Set
+    End Property
+    Public Property bytel() As Byte
+        Get
+            Return m_MyData.bytel
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.bytel = Value
+        End Set
+    End Property
+    Public Property bytem() As Byte
+        Get
+            Return m_MyData.bytem
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.bytem = Value
+        End Set
+    End Property
+    Public Property byten() As Byte
+        Get
+            Return m_MyData.byten
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byten = Value
+        End Set
+    End Property
+    Public Property byteo() As Byte
+        Get
+            Return m_MyData.byteo
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteo = Value
+        End Set
+    End Property
+    Public Property bytep() As Byte
+        Get
+            Return m_MyData.bytep
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.bytep = Value
+        End Set
+    End Property
+    Public Property byteq() As Byte
+        Get
+            Return m_MyData.byteq
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteq = Value
+        End Set
+    End Property
+    Public Property byter() As Byte
+        Get
+            Return m_MyData.byter
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byter = Value
+        End Set
+    End Property
+    Public Property bytes() As Byte
+        Get
+            Return m_MyData.bytes
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.bytes = Value
+        End Set
+    End Property
+    Public Property bytet() As Byte
+        Get
+            Return m_MyData.bytet
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.bytet = Value
+        End Set
+    End Property
+    Public Property byteu() As Byte
+        Get
+            Return m_MyData.byteu
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteu = Value
+        End Set
+    End Property
+    Public Property bytev() As Byte
+        Get
+            Return m_MyData.bytev
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.bytev = Value
+        End Set
+    End Property
+    Public Property bytew() As Byte
+        Get
+            Return m_MyData.bytew
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.bytew = Value
+        End Set
+    End Property
+    Public Property bytex() As Byte
+        Get
+            Return m_MyData.bytex
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.bytex = Value
+        End Set
+    End Property
+    Public Property bytey() As Byte
+        Get
+            Return m_MyData.bytey
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.bytey = Value
+        End Set
+    End Property
+    Public Property bytez() As Byte
+        Get
+            Return m_MyData.bytez
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.bytez = Value
+        End Set
+    End Property
+    Public Property byteAA() As Byte
+        Get
+            Return m_MyData.byteAA
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteAA = Value
+        End Set
+    End Property
+    Public Property byteBB() As Byte
+        Get
+            Return m_MyData.byteBB
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteBB = Value
+        End Set
+    End Property
+    Public Property byteCC() As Byte
+        Get
+            Return m_MyData.byteCC
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteCC = Value
+        End Set
+    End Property
+    Public Property byteDD() As Byte
+        Get
+            Return m_MyData.byteDD
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteDD = Value
+        End Set
+    End Property
+    Public Property byteEE() As Byte
+        Get
+            Return m_MyData.byteEE
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteEE = Value
+        End Set
+    End Property
+    Public Property byteFF() As Byte
+        Get
+            Return m_MyData.byteFF
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteFF = Value
+        End Set
+    End Property
+    Public Property byteGG() As Byte
+        Get
+            Return m_MyData.byteGG
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteGG = Value
+        End Set
+    End Property
+    Public Property byteHH() As Byte
+        Get
+            Return m_MyData.byteHH
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteHH = Value
+        End Set
+    End Property
+    Public Property byteII() As Byte
+        Get
+            Return m_MyData.byteII
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteII = Value
+        End Set
+    End Property
+    Public Property byteJJ() As Byte
+        Get
+            Return m_MyData.byteJJ
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteJJ = Value
+        End Set
+    End Property
+    Public Property byteKK() As Byte
+        Get
+            Return m_MyData.byteKK
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteKK = Value
+        End Set
+    End Property
+    Public Property byteLL() As Byte
+        Get
+            Return m_MyData.byteLL
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteLL = Value
+        End Set
+    End Property
+    Public Property byteMM() As Byte
+        Get
+            Return m_MyData.byteMM
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteMM = Value
+        End Set
+    End Property
+    Public Property byteNN() As Byte
+        Get
+            Return m_MyData.byteNN
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteNN = Value
+        End Set
+    End Property
+    Public Property byteOO() As Byte
+        Get
+            Return m_MyData.byteOO
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteOO = Value
+        End Set
+    End Property
+    Public Property bytePP() As Byte
+        Get
+            Return m_MyData.bytePP
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.bytePP = Value
+        End Set
+    End Property
+    Public Property byteQQ() As Byte
+        Get
+            Return m_MyData.byteQQ
+        End Get
+        Set(ByVal Value As Byte)
+            m_MyData.byteQQ = Value
+        End Set
+    End Property
+End Class

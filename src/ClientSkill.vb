@@ -472,3 +472,271 @@ Public Class ClientSkill
     End Sub
 
 End Class
+
+''' <summary>
+''' The grid rows of ClientSkill, one a CSkill record; the property names are the grid's column
+''' MappingNames, which DataUnload reads back.
+''' </summary>
+Public Class CSkillFileGridData
+    Inherits ClientTableGridData(Of CSkill, CSkillFileRow)
+End Class
+
+Public Class CSkillFileRow
+    Inherits ClientTableRow(Of CSkill)
+
+    Public Sub New()
+    End Sub
+
+    Public Sub New(ByVal record As CSkill)
+        m_MyData = record
+    End Sub
+
+    Public Property ID() As Integer
+        Get
+            Return m_MyData.ID
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.ID = Value
+        End Set
+    End Property
+    Public Property Name() As String
+        Get
+            Return m_MyData.Name
+        End Get
+        Set(ByVal Value As String)
+            m_MyData.Name = Value
+        End Set
+    End Property
+    Public Property Level() As Integer
+        Get
+            Return m_MyData.Level
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.Level = Value
+        End Set
+    End Property
+    Public Property Damage() As Integer
+        Get
+            Return m_MyData.Damage
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.Damage = Value
+        End Set
+    End Property
+    Public Property Mana() As Integer
+        Get
+            Return m_MyData.Mana
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.Mana = Value
+        End Set
+    End Property
+    Public Property AG() As Integer
+        Get
+            Return m_MyData.AG
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.AG = Value
+        End Set
+    End Property
+    Public Property Distance() As Integer
+        Get
+            Return m_MyData.Distance
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.Distance = Value
+        End Set
+    End Property
+    Public Property unk1() As Integer
+        Get
+            Return m_MyData.unk1
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.unk1 = Value
+        End Set
+    End Property
+    Public Property unk2() As Integer
+        Get
+            Return m_MyData.unk2
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.unk2 = Value
+        End Set
+    End Property
+    Public Property unk3() As Integer
+        Get
+            Return m_MyData.unk3
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.unk3 = Value
+        End Set
+    End Property
+    Public Property unk4() As Integer
+        Get
+            Return m_MyData.unk4
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.unk4 = Value
+        End Set
+    End Property
+    Public Property Magic() As Integer
+        Get
+            Return m_MyData.Magic
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.Magic = Value
+        End Set
+    End Property
+    Public Property unk5() As Integer
+        Get
+            Return m_MyData.unk5
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.unk5 = Value
+        End Set
+    End Property
+    Public Property Skill() As Integer
+        Get
+            Return m_MyData.Skill
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.Skill = Value
+        End Set
+    End Property
+    Public Property unk6() As Integer
+        Get
+            Return m_MyData.unk6
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.unk6 = Value
+        End Set
+    End Property
+    Public Property unk7() As Integer
+        Get
+            Return m_MyData.unk7
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.unk7 = Value
+        End Set
+    End Property
+    Public Property unk8() As Integer
+        Get
+            Return m_MyData.unk8
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.unk8 = Value
+        End Set
+    End Property
+    Public Property unk9() As Integer
+        Get
+            Return m_MyData.unk9
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.unk9 = Value
+        End Set
+    End Property
+    Public Property DWSM() As Integer
+        Get
+            Return m_MyData.DWSM
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.DWSM = Value
+        End Set
+    End Property
+    Public Property DKBK() As Integer
+        Get
+            Return m_MyData.DKBK
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.DKBK = Value
+        End Set
+    End Property
+    Public Property EME() As Integer
+        Get
+            Return m_MyData.EME
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.EME = Value
+        End Set
+    End Property
+    Public Property MG() As Integer
+        Get
+            Return m_MyData.MG
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.MG = Value
+        End Set
+    End Property
+    Public Property DL() As Integer
+        Get
+            Return m_MyData.DL
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.DL = Value
+        End Set
+    End Property
+    Public Property unka() As Integer
+        Get
+            Return m_MyData.unka
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.unka = Value
+        End Set
+    End Property
+    Public Property unkb() As Integer
+        Get
+            Return m_MyData.unkb
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.unkb = Value
+        End Set
+    End Property
+    Public Property unkc() As Integer
+        Get
+            Return m_MyData.unkc
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.unkc = Value
+        End Set
+    End Property
+    Public Property unkd() As Integer
+        Get
+            Return m_MyData.unkd
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.unkd = Value
+        End Set
+    End Property
+    Public Property unke() As Integer
+        Get
+            Return m_MyData.unke
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.unke = Value
+        End Set
+    End Property
+    Public Property unkf() As Integer
+        Get
+            Return m_MyData.unkf
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.unkf = Value
+        End Set
+    End Property
+    Public Property unkg() As Integer
+        Get
+            Return m_MyData.unkg
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.unkg = Value
+        End Set
+    End Property
+    Public Property unkh() As Integer
+        Get
+            Return m_MyData.unkh
+        End Get
+        Set(ByVal Value As Integer)
+            m_MyData.unkh = Value
+        End Set
+    End Property
+End Class

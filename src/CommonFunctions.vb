@@ -289,6 +289,8 @@ Public Module CommonFunctions
         filedialog.Multiselect = False
         filedialog.ShowDialog()
         Dim filenam As String = filedialog.FileName
+        ' Mono's dialog gives "/" paths, which the split below at "\" would not take apart.
+        filenam = Replace(filenam, "/", "\")
 
         Dim temp(2) As String
 

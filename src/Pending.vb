@@ -6,47 +6,12 @@ Public Class About
     Inherits System.Windows.Forms.Form
 End Class
 
-Public Class ClientCredit
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
 Public Class ClientDialog
     Inherits System.Windows.Forms.Form
     Friend filename As String, filepath As String
 End Class
 
-Public Class ClientFilter
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class ClientGate
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
 Public Class ClientItem
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class ClientItemOption
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class ClientItemType
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class ClientMobSkill
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class ClientMover
     Inherits System.Windows.Forms.Form
     Friend filename As String, filepath As String
 End Class
@@ -59,17 +24,7 @@ Public Class ClientSerial
     Inherits System.Windows.Forms.Form
 End Class
 
-Public Class ClientSkill
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
 Public Class ClientSlide
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class ClientText
     Inherits System.Windows.Forms.Form
     Friend filename As String, filepath As String
 End Class
