@@ -2,22 +2,7 @@
 ''' Empty placeholder forms for the editors that frmMain opens and that are not written yet. Each
 ''' issue that writes the real class removes its placeholder here.
 ''' </summary>
-Public Class ClientCredit
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
 Public Class ClientDialog
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class ClientFilter
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class ClientGate
     Inherits System.Windows.Forms.Form
     Friend filename As String, filepath As String
 End Class
@@ -27,41 +12,11 @@ Public Class ClientItem
     Friend filename As String, filepath As String
 End Class
 
-Public Class ClientItemOption
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class ClientItemType
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class ClientMobSkill
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class ClientMover
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
 Public Class ClientQuest
     Inherits System.Windows.Forms.Form
 End Class
 
-Public Class ClientSkill
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
 Public Class ClientSlide
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class ClientText
     Inherits System.Windows.Forms.Form
     Friend filename As String, filepath As String
 End Class
