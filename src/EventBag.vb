@@ -12,7 +12,7 @@ Public Class EventBag
     ''' </summary>
     Private Sub Shop_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadFlg = True
-        Dim FILE_NAME As String = ServerPath & "\" & SDATA & "\" & SLANG & "\" & UserLang & "\item(" & UserLang & ").txt"
+        Dim FILE_NAME As String = ServerPath & "\" & SDATA & "\" & SLANG & "\" & LCase(UserLang) & "\item(" & LCase(UserLang) & ").txt"
         Dim Line() As String = ReadTXTFile(FILE_NAME)
 
         SRItemData = ParseServerMItem(Line)

@@ -69,31 +69,3 @@ Public Class ClientText
     Inherits System.Windows.Forms.Form
     Friend filename As String, filepath As String
 End Class
-
-Public Class EventBag
-    Inherits System.Windows.Forms.Form
-End Class
-
-Public Class ServerGate
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class ServerMItem
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class ServerMSkill
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class ServerSkill
-    Inherits System.Windows.Forms.Form
-    Friend filename As String, filepath As String
-End Class
-
-Public Class Shop
-    Inherits System.Windows.Forms.Form
-End Class

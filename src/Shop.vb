@@ -17,7 +17,7 @@ Public Class Shop
         LoadFlg = True
 
         'load item.txt data into array
-        FileName = ServerPath & "\" & SDATA & "\" & SLANG & "\" & UserLang & "\item(" & UserLang & ").txt"
+        FileName = ServerPath & "\" & SDATA & "\" & SLANG & "\" & LCase(UserLang) & "\item(" & LCase(UserLang) & ").txt"
         FileData = ReadTXTFile(FileName)
         ' The item list has to be loaded before any shop, since slot names are looked up in it.
         SRItemData = ParseServerMItem(FileData)

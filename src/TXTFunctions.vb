@@ -41,6 +41,36 @@ Public Module TXTFunctions
     End Function
 
     ''' <summary>
+    ''' One record of the given structure a line, its fields 0 to last set in the order the
+    ''' structure declares them from the line's fields in turn.
+    ''' </summary>
+    Private Function Table(ByVal lines() As String, ByVal type As Type, ByVal last As Integer) As Array
+        Dim result As New ArrayList
+        Dim fields() As Reflection.FieldInfo = type.GetFields()
+        For Each f As String() In Records(lines)
+            ' A ValueType variable holds the boxed record itself; an Object one would be copied
+            ' on each use, and SetValue would fill the copies.
+            Dim record As ValueType = Activator.CreateInstance(type)
+            For i As Integer = 0 To last
+                fields(i).SetValue(record, Convert.ChangeType(f(i), fields(i).FieldType))
+            Next
+            result.Add(record)
+        Next
+        Return result.ToArray(type)
+    End Function
+
+    ''' <summary>
+    ''' One line a record, all its fields in the order the structure declares them.
+    ''' </summary>
+    Private Function Rows(ByVal records As Array) As String()
+        Dim result As New ArrayList
+        For Each record As Object In records
+            result.Add(Line(Array.ConvertAll(record.GetType().GetFields(), Function(field) field.GetValue(record))))
+        Next
+        Return result.ToArray(GetType(String))
+    End Function
+
+    ''' <summary>
     ''' item(kor).txt: a line holding one number opens a section, and that number is the Category
     ''' of the items below it.
     ''' </summary>
@@ -283,5 +313,84 @@ Public Module TXTFunctions
         Next
         If UBound(spawns) >= 0 Then result.Add("end")
         Return result.ToArray(GetType(String))
+    End Function
+
+    ''' <summary>
+    ''' item(chs/eng/tai/jap).txt: sections as in item(kor).txt, each item line the ItemID and the
+    ''' quoted Name. A full item(kor).txt line, with Sitemelements fields, has its Name seventh, as
+    ''' ParseServerItem reads it, so Shop and EventBag can load the item list of any language.
+    ''' </summary>
+    Public Function ParseServerMItem(ByVal lines() As String) As SMitem()
+        Dim items As New ArrayList
+        Dim category As Integer
+        For Each f As String() In Records(lines)
+            If UBound(f) = 0 Then
+                category = f(0)
+            Else
+                Dim item As New SMitem
+                item.Category = category
+                item.ItemID = f(0)
+                If f.Length = Sitemelements Then item.Name = f(6) Else item.Name = f(SMitemelements - 1)
+                items.Add(item)
+            End If
+        Next
+        Return items.ToArray(GetType(SMitem))
+    End Function
+
+    ''' <summary>
+    ''' Each run of items of one Category becomes a section: its number, its items and "end".
+    ''' </summary>
+    Public Function EncodeServerMItem(ByVal items() As SMitem) As String()
+        Dim result As New ArrayList
+        For i As Integer = 0 To UBound(items)
+            If i = 0 OrElse items(i).Category <> items(i - 1).Category Then
+                If i > 0 Then result.Add("end")
+                result.Add(items(i).Category.ToString)
+            End If
+            result.Add(Line(items(i).ItemID, items(i).Name))
+        Next
+        If UBound(items) >= 0 Then result.Add("end")
+        Return result.ToArray(GetType(String))
+    End Function
+
+    ''' <summary>
+    ''' skill(kor).txt: one skill a line, its fields in Sskill's order.
+    ''' </summary>
+    Public Function ParseServerSkill(ByVal lines() As String) As Sskill()
+        Return Table(lines, GetType(Sskill), Sskillelements)
+    End Function
+
+    Public Function EncodeServerSkill(ByVal skills() As Sskill) As String()
+        Return Rows(skills)
+    End Function
+
+    ''' <summary>
+    ''' skill(chs/eng/tai/jap).txt: one skill a line, its ItemID and quoted Name.
+    ''' </summary>
+    Public Function ParseServerMSkill(ByVal lines() As String) As SMskill()
+        Return Table(lines, GetType(SMskill), SMskillelements)
+    End Function
+
+    Public Function EncodeServerMSkill(ByVal skills() As SMskill) As String()
+        Return Rows(skills)
+    End Function
+
+    ''' <summary>
+    ''' gate.txt: one gate a line, ID Flag MapNum X1 Y1 X2 Y2 Target Dir Level.
+    ''' </summary>
+    Public Function ParseServerGate(ByVal lines() As String) As SGate()
+        Return Table(lines, GetType(SGate), 9)
+    End Function
+
+    Public Function EncodeServerGate(ByVal gates() As SGate) As String()
+        Return Rows(gates)
+    End Function
+
+    ''' <summary>
+    ''' shopN.txt and eventitembagN.txt: one slot a line, Type Num Level Dur Luck Skill Options, as
+    ''' SaveShop in Shop and EventBag writes them.
+    ''' </summary>
+    Public Function ParseServerShop(ByVal lines() As String) As SShop()
+        Return Table(lines, GetType(SShop), 6)
     End Function
 End Module
