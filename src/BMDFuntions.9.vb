@@ -23,7 +23,7 @@ Partial Public Module BMDFuntions
             ' 37.
             mystr = Left(LTrim(RTrim(rawdata(i).name)) & str(0, 33), 33)
             For ptr = startpos + 5 To startpos + 37
-                data(ptr) = Asc(Mid(mystr, (ptr - startpos), 1))
+                data(ptr) = Asc(Mid(mystr, (ptr - startpos - 4), 1))
             Next ptr
             For x = 0 To 15
                 ' Step entries are 20 bytes each at offsets 38 to 357. For example, x = 15 starts

@@ -289,8 +289,8 @@ err1:
         Dim n As Integer = 0
         RecordCount = UBound(rawdata) + 1
 
-        ' The 48 extra bytes are the 8-byte header plus 8 group bytes for five groups (8 + 5 × 8).
-        ReDim db(RecordCount * recordsize + 47)
+        ' The 8-byte header plus 8 group bytes for each group of 32 names.
+        ReDim db(RecordCount * recordsize + 8 + ((RecordCount + 31) \ 32) * 8 - 1)
         For i = 0 To 7
             ' The header is padded with zeros or cut to 8 bytes.
             If i <= Len(rawdata(0).Header) - 1 Then

@@ -8,7 +8,7 @@ Public Class ClientTablesTests
     ''' Writes fb as ClientPath/file in a new client folder, with the test-client box ticked for a
     ''' *test.bmd name, and returns its full path.
     ''' </summary>
-    Private Shared Function ClientFile(ByVal file As String, ByVal fb() As Byte) As String
+    Friend Shared Function ClientFile(ByVal file As String, ByVal fb() As Byte) As String
         FenraTo.ClientPath = Dialogs.TempFolder()
         FenraTo.ClientTestVersion = If(file.EndsWith("test.bmd"), 1, 0)
         Dim path As String = IO.Path.Combine(FenraTo.ClientPath, file)
@@ -21,7 +21,7 @@ Public Class ClientTablesTests
     ''' Two records of recordsize and a trailer; record 1 holds value at offset, as text or, when
     ''' it is a number, as that byte.
     ''' </summary>
-    Private Shared Function Table(ByVal recordsize As Integer, ByVal trailer As Integer, ByVal offset As Integer, ByVal value As String) As Byte()
+    Friend Shared Function Table(ByVal recordsize As Integer, ByVal trailer As Integer, ByVal offset As Integer, ByVal value As String) As Byte()
         Dim fb(2 * recordsize + trailer - 1) As Byte
         If IsNumeric(value) Then fb(recordsize + offset) = CByte(value) Else System.Text.Encoding.ASCII.GetBytes(value).CopyTo(fb, recordsize + offset)
         Return fb
@@ -31,21 +31,21 @@ Public Class ClientTablesTests
         Return Dialogs.OpenFromMenu(Of Form)(Function(main) main.GetType().GetProperty(menu, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main))
     End Function
 
-    Private Shared Function Column(ByVal editor As Form, ByVal field As String) As Integer
-        Dim styles = CType(editor.Controls("DataGrid1"), DataGrid).TableStyles(0).GridColumnStyles
+    Private Shared Function Column(ByVal editor As Form, ByVal field As String, Optional ByVal grid As String = "DataGrid1") As Integer
+        Dim styles = CType(editor.Controls(grid), DataGrid).TableStyles(0).GridColumnStyles
         Return styles.IndexOf(styles(field))
     End Function
 
-    Private Shared Function Cell(ByVal editor As Form, ByVal row As Integer, ByVal field As String) As String
-        Return CType(editor.Controls("DataGrid1"), DataGrid)(row, Column(editor, field)).ToString()
+    Friend Shared Function Cell(ByVal editor As Form, ByVal row As Integer, ByVal field As String, Optional ByVal grid As String = "DataGrid1") As String
+        Return CType(editor.Controls(grid), DataGrid)(row, Column(editor, field, grid)).ToString()
     End Function
 
     ''' <summary>
     ''' Types value into a cell and moves to the first row, which commits the edit.
     ''' </summary>
-    Private Shared Sub Edit(ByVal editor As Form, ByVal row As Integer, ByVal field As String, ByVal value As String)
-        Dim grid As DataGrid = editor.Controls("DataGrid1")
-        grid.CurrentCell = New DataGridCell(row, Column(editor, field))
+    Friend Shared Sub Edit(ByVal editor As Form, ByVal row As Integer, ByVal field As String, ByVal value As String, Optional ByVal name As String = "DataGrid1")
+        Dim grid As DataGrid = editor.Controls(name)
+        grid.CurrentCell = New DataGridCell(row, Column(editor, field, name))
         CType(grid.TableStyles(0).GridColumnStyles(field), DataGridTextBoxColumn).TextBox.Text = value
         grid.CurrentCell = New DataGridCell(0, 0)
     End Sub
@@ -81,21 +81,29 @@ Public Class ClientTablesTests
     <InlineData("MenuItem6", "Data/Local/ItemSetType.bmd", 4, 4, 0, "Flag", "3", "4")>
     Public Sub EditorShowsAndSavesAnEdit(ByVal menu As String, ByVal file As String, ByVal recordsize As Integer, ByVal trailer As Integer, ByVal offset As Integer, ByVal field As String, ByVal value As String, ByVal edited As String)
         Dim path As String = ClientFile(file, Table(recordsize, trailer, offset, value))
+        SavesAnEdit(menu, 2, 1, field, value, edited)
+        Assert.Equal(2 * recordsize + trailer, IO.File.ReadAllBytes(path).Length)
+        If trailer > 0 Then AssertChecksum(path)
+    End Sub
+
+    ''' <summary>
+    ''' The editor that menu opens has rows rows and shows value in row; value edited to edited is
+    ''' saved and shows again when the file is reopened.
+    ''' </summary>
+    Friend Shared Sub SavesAnEdit(ByVal menu As String, ByVal rows As Integer, ByVal row As Integer, ByVal field As String, ByVal value As String, ByVal edited As String)
         Using answers As New Dialogs
             Dim editor As Form = Open(menu)
-            Assert.Equal(2, CType(editor.Controls("DataGrid1"), DataGrid).DataSource.Count)
-            Assert.Equal(value, Cell(editor, 1, field))
-            Edit(editor, 1, field, edited)
+            Assert.Equal(rows, CType(editor.Controls("DataGrid1"), DataGrid).DataSource.Count)
+            Assert.Equal(value, Cell(editor, row, field))
+            Edit(editor, row, field, edited)
             CType(editor.Controls("btnSave"), Button).PerformClick()
             Assert.Contains("File Saved", answers.Texts)
             editor.Close()
 
             editor = Open(menu)
-            Assert.Equal(edited, Cell(editor, 1, field))
+            Assert.Equal(edited, Cell(editor, row, field))
             editor.Close()
         End Using
-        Assert.Equal(2 * recordsize + trailer, IO.File.ReadAllBytes(path).Length)
-        If trailer > 0 Then AssertChecksum(path)
     End Sub
 
     <Fact>

@@ -1,0 +1,13 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Class ClientDialog
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents DataGrid1 As System.Windows.Forms.DataGrid
+    Friend WithEvents btnSave As System.Windows.Forms.Button
+
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.DataGrid1 = New System.Windows.Forms.DataGrid
+        Me.btnSave = New System.Windows.Forms.Button
+        ClientTables.LayOutTable(Me, Me.DataGrid1, Me.btnSave)
+        Me.Name = "ClientDialog"
+    End Sub
+End Class
