@@ -31,11 +31,11 @@ End Class
 ''' The grid rows of ClientCredit.
 ''' </summary>
 Public Class CCreditFileGridData
-    Inherits ClientTableGridData(Of CCredit, CCreditFileRow)
+    Inherits TableGridData(Of CCredit, CCreditFileRow)
 End Class
 
 Public Class CCreditFileRow
-    Inherits ClientTableRow(Of CCredit)
+    Inherits TableRow(Of CCredit)
     Public Property ID() As Integer
         Get
             Return m_MyData.ID

@@ -36,11 +36,11 @@ End Class
 ''' The grid rows of ClientDialog.
 ''' </summary>
 Public Class CDialogFileGridData
-    Inherits ClientTableGridData(Of CDialog, CDialogFileRow)
+    Inherits TableGridData(Of CDialog, CDialogFileRow)
 End Class
 
 Public Class CDialogFileRow
-    Inherits ClientTableRow(Of CDialog)
+    Inherits TableRow(Of CDialog)
     Public Property ID() As Integer
         Get
             Return m_MyData.ID

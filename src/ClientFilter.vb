@@ -31,11 +31,11 @@ End Class
 ''' The grid rows of ClientFilter.
 ''' </summary>
 Public Class CFilterFileGridData
-    Inherits ClientTableGridData(Of CFilter, CFilterFileRow)
+    Inherits TableGridData(Of CFilter, CFilterFileRow)
 End Class
 
 Public Class CFilterFileRow
-    Inherits ClientTableRow(Of CFilter)
+    Inherits TableRow(Of CFilter)
     Public Property ID() As Integer
         Get
             Return m_MyData.ID

@@ -31,11 +31,11 @@ End Class
 ''' The grid rows of ClientGate.
 ''' </summary>
 Public Class CGateFileGridData
-    Inherits ClientTableGridData(Of CGate, CGateFileRow)
+    Inherits TableGridData(Of CGate, CGateFileRow)
 End Class
 
 Public Class CGateFileRow
-    Inherits ClientTableRow(Of CGate)
+    Inherits TableRow(Of CGate)
     Public Property ID() As Integer
         Get
             Return m_MyData.ID

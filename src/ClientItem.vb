@@ -46,11 +46,11 @@ End Class
 ''' The grid rows of ClientItem.
 ''' </summary>
 Public Class CItemFileGridData
-    Inherits ClientTableGridData(Of CItem, CItemFileRow)
+    Inherits TableGridData(Of CItem, CItemFileRow)
 End Class
 
 Public Class CItemFileRow
-    Inherits ClientTableRow(Of CItem)
+    Inherits TableRow(Of CItem)
     Public Property ID() As Integer
         Get
             Return m_MyData.ID

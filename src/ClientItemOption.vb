@@ -504,11 +504,11 @@ End Class
 ''' column MappingNames.
 ''' </summary>
 Public Class CIOptionFileGridData
-    Inherits ClientTableGridData(Of CIOption, CIOptionFileRow)
+    Inherits TableGridData(Of CIOption, CIOptionFileRow)
 End Class
 
 Public Class CIOptionFileRow
-    Inherits ClientTableRow(Of CIOption)
+    Inherits TableRow(Of CIOption)
 
     Public Sub New()
     End Sub

@@ -31,11 +31,11 @@ End Class
 ''' The grid rows of ClientItemType.
 ''' </summary>
 Public Class CITypeFileGridData
-    Inherits ClientTableGridData(Of CIType, CITypeFileRow)
+    Inherits TableGridData(Of CIType, CITypeFileRow)
 End Class
 
 Public Class CITypeFileRow
-    Inherits ClientTableRow(Of CIType)
+    Inherits TableRow(Of CIType)
     Public Property ID() As Integer
         Get
             Return m_MyData.ID

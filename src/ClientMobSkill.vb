@@ -31,11 +31,11 @@ End Class
 ''' The grid rows of ClientMobSkill.
 ''' </summary>
 Public Class CMobSkillFileGridData
-    Inherits ClientTableGridData(Of CMobSkill, CMobSkillFileRow)
+    Inherits TableGridData(Of CMobSkill, CMobSkillFileRow)
 End Class
 
 Public Class CMobSkillFileRow
-    Inherits ClientTableRow(Of CMobSkill)
+    Inherits TableRow(Of CMobSkill)
     Public Property ID() As Integer
         Get
             Return m_MyData.ID

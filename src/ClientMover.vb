@@ -31,11 +31,11 @@ End Class
 ''' The grid rows of ClientMover.
 ''' </summary>
 Public Class CMoverFileGridData
-    Inherits ClientTableGridData(Of CMover, CMoverFileRow)
+    Inherits TableGridData(Of CMover, CMoverFileRow)
 End Class
 
 Public Class CMoverFileRow
-    Inherits ClientTableRow(Of CMover)
+    Inherits TableRow(Of CMover)
     Public Property ID() As Integer
         Get
             Return m_MyData.ID

@@ -73,19 +73,19 @@ End Class
 ''' The grid rows of ClientQuest: the quests, and the rewards and requirements of one quest.
 ''' </summary>
 Public Class CQuestFileGridData
-    Inherits ClientTableGridData(Of CQuest, CQuestFileRow)
+    Inherits TableGridData(Of CQuest, CQuestFileRow)
 End Class
 
 Public Class CQuestRewardGridData
-    Inherits ClientTableGridData(Of CQuestParams, CQuestRewardRow)
+    Inherits TableGridData(Of CQuestParams, CQuestRewardRow)
 End Class
 
 Public Class CQuestRequireGridData
-    Inherits ClientTableGridData(Of CQuestRequires, CQuestRequireRow)
+    Inherits TableGridData(Of CQuestRequires, CQuestRequireRow)
 End Class
 
 Public Class CQuestFileRow
-    Inherits ClientTableRow(Of CQuest)
+    Inherits TableRow(Of CQuest)
     Public Property params() As Byte
         Get
             Return m_MyData.params
@@ -145,7 +145,7 @@ Public Class CQuestFileRow
 End Class
 
 Public Class CQuestRewardRow
-    Inherits ClientTableRow(Of CQuestParams)
+    Inherits TableRow(Of CQuestParams)
     Public Property unk1() As Byte
         Get
             Return m_MyData.unk1
@@ -277,7 +277,7 @@ Public Class CQuestRewardRow
 End Class
 
 Public Class CQuestRequireRow
-    Inherits ClientTableRow(Of CQuestRequires)
+    Inherits TableRow(Of CQuestRequires)
     Public Property unk1() As Byte
         Get
             Return m_MyData.unk1

@@ -478,11 +478,11 @@ End Class
 ''' MappingNames, which DataUnload reads back.
 ''' </summary>
 Public Class CSkillFileGridData
-    Inherits ClientTableGridData(Of CSkill, CSkillFileRow)
+    Inherits TableGridData(Of CSkill, CSkillFileRow)
 End Class
 
 Public Class CSkillFileRow
-    Inherits ClientTableRow(Of CSkill)
+    Inherits TableRow(Of CSkill)
 
     Public Sub New()
     End Sub

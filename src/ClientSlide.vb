@@ -34,11 +34,11 @@ End Class
 ''' The grid rows of ClientSlide.
 ''' </summary>
 Public Class CSlideFileGridData
-    Inherits ClientTableGridData(Of CSlide, CSlideFileRow)
+    Inherits TableGridData(Of CSlide, CSlideFileRow)
 End Class
 
 Public Class CSlideFileRow
-    Inherits ClientTableRow(Of CSlide)
+    Inherits TableRow(Of CSlide)
     Public Property Header() As String
         Get
             Return m_MyData.Header

@@ -31,11 +31,11 @@ End Class
 ''' The grid rows of ClientText.
 ''' </summary>
 Public Class CTextFileGridData
-    Inherits ClientTableGridData(Of CText, CTextFileRow)
+    Inherits TableGridData(Of CText, CTextFileRow)
 End Class
 
 Public Class CTextFileRow
-    Inherits ClientTableRow(Of CText)
+    Inherits TableRow(Of CText)
     Public Property ID() As Integer
         Get
             Return m_MyData.ID

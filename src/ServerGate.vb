@@ -12,86 +12,86 @@ Public Class ServerGate
 End Class
 
 Public Class SGateRow
-    Inherits GridRow(Of Globals.SGate)
+    Inherits TableRow(Of Globals.SGate)
 
     Public Property ID() As Integer
         Get
-            Return Data.ID
+            Return m_MyData.ID
         End Get
         Set(ByVal Value As Integer)
-            Data.ID = Value
+            m_MyData.ID = Value
         End Set
     End Property
     Public Property Flag() As Integer
         Get
-            Return Data.Flag
+            Return m_MyData.Flag
         End Get
         Set(ByVal Value As Integer)
-            Data.Flag = Value
+            m_MyData.Flag = Value
         End Set
     End Property
     Public Property MapNum() As Integer
         Get
-            Return Data.MapNum
+            Return m_MyData.MapNum
         End Get
         Set(ByVal Value As Integer)
-            Data.MapNum = Value
+            m_MyData.MapNum = Value
         End Set
     End Property
     Public Property X1() As Integer
         Get
-            Return Data.X1
+            Return m_MyData.X1
         End Get
         Set(ByVal Value As Integer)
-            Data.X1 = Value
+            m_MyData.X1 = Value
         End Set
     End Property
     Public Property Y1() As Integer
         Get
-            Return Data.Y1
+            Return m_MyData.Y1
         End Get
         Set(ByVal Value As Integer)
-            Data.Y1 = Value
+            m_MyData.Y1 = Value
         End Set
     End Property
     Public Property X2() As Integer
         Get
-            Return Data.X2
+            Return m_MyData.X2
         End Get
         Set(ByVal Value As Integer)
-            Data.X2 = Value
+            m_MyData.X2 = Value
         End Set
     End Property
     Public Property Y2() As Integer
         Get
-            Return Data.Y2
+            Return m_MyData.Y2
         End Get
         Set(ByVal Value As Integer)
-            Data.Y2 = Value
+            m_MyData.Y2 = Value
         End Set
     End Property
     Public Property Target() As Integer
         Get
-            Return Data.Target
+            Return m_MyData.Target
         End Get
         Set(ByVal Value As Integer)
-            Data.Target = Value
+            m_MyData.Target = Value
         End Set
     End Property
     Public Property Dir() As Integer
         Get
-            Return Data.Dir
+            Return m_MyData.Dir
         End Get
         Set(ByVal Value As Integer)
-            Data.Dir = Value
+            m_MyData.Dir = Value
         End Set
     End Property
     Public Property Level() As Integer
         Get
-            Return Data.Level
+            Return m_MyData.Level
         End Get
         Set(ByVal Value As Integer)
-            Data.Level = Value
+            m_MyData.Level = Value
         End Set
     End Property
 End Class

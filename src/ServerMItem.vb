@@ -13,30 +13,30 @@ Public Class ServerMItem
 End Class
 
 Public Class SMitemRow
-    Inherits GridRow(Of Globals.SMitem)
+    Inherits TableRow(Of Globals.SMitem)
 
     Public Property Category() As Integer
         Get
-            Return Data.Category
+            Return m_MyData.Category
         End Get
         Set(ByVal Value As Integer)
-            Data.Category = Value
+            m_MyData.Category = Value
         End Set
     End Property
     Public Property ItemID() As Integer
         Get
-            Return Data.ItemID
+            Return m_MyData.ItemID
         End Get
         Set(ByVal Value As Integer)
-            Data.ItemID = Value
+            m_MyData.ItemID = Value
         End Set
     End Property
     Public Property Name() As String
         Get
-            Return Data.Name
+            Return m_MyData.Name
         End Get
         Set(ByVal Value As String)
-            Data.Name = Value
+            m_MyData.Name = Value
         End Set
     End Property
 End Class

@@ -34,7 +34,7 @@ Public Class ServerMSB
         m_SMSBfile.Clear()
         For recno As Integer = 0 To UBound(SMSBData)
             If SMSBData(recno).Map = nudMap.Value Then
-                m_SMSBfile.Add(New SMSBRow With {.Data = SMSBData(recno), .Parent = m_SMSBfile})
+                m_SMSBfile.Add(New SMSBRow With {.Record = SMSBData(recno)})
             End If
         Next
         DataGrid1.DataSource = m_SMSBfile
@@ -49,7 +49,7 @@ Public Class ServerMSB
     ''' </summary>
     Private Sub DataUnload()
         For Each row As SMSBRow In m_SMSBfile
-            SMSBData(row.Data.Index) = row.Data
+            SMSBData(row.Record.Index) = row.Record
         Next
     End Sub
 
@@ -74,90 +74,90 @@ Public Class ServerMSB
 End Class
 
 Public Class SMSBGridData
-    Inherits GridData(Of SMSBRow)
+    Inherits TableGridData(Of Globals.SMonSB, SMSBRow)
 End Class
 
 ''' <summary>
 ''' Type is the section the spawn stands in; Save writes the records section by section.
 ''' </summary>
 Public Class SMSBRow
-    Inherits GridRow(Of Globals.SMonSB)
+    Inherits TableRow(Of Globals.SMonSB)
 
     Public ReadOnly Property Type() As Integer
         Get
-            Return Data.Type
+            Return m_MyData.Type
         End Get
     End Property
     Public Property Number() As Integer
         Get
-            Return Data.Number
+            Return m_MyData.Number
         End Get
         Set(ByVal Value As Integer)
-            Data.Number = Value
+            m_MyData.Number = Value
         End Set
     End Property
     Public Property Map() As Integer
         Get
-            Return Data.Map
+            Return m_MyData.Map
         End Get
         Set(ByVal Value As Integer)
-            Data.Map = Value
+            m_MyData.Map = Value
         End Set
     End Property
     Public Property Distance() As Integer
         Get
-            Return Data.Distance
+            Return m_MyData.Distance
         End Get
         Set(ByVal Value As Integer)
-            Data.Distance = Value
+            m_MyData.Distance = Value
         End Set
     End Property
     Public Property X1() As Integer
         Get
-            Return Data.X1
+            Return m_MyData.X1
         End Get
         Set(ByVal Value As Integer)
-            Data.X1 = Value
+            m_MyData.X1 = Value
         End Set
     End Property
     Public Property Y1() As Integer
         Get
-            Return Data.Y1
+            Return m_MyData.Y1
         End Get
         Set(ByVal Value As Integer)
-            Data.Y1 = Value
+            m_MyData.Y1 = Value
         End Set
     End Property
     Public Property X2() As Integer
         Get
-            Return Data.X2
+            Return m_MyData.X2
         End Get
         Set(ByVal Value As Integer)
-            Data.X2 = Value
+            m_MyData.X2 = Value
         End Set
     End Property
     Public Property Y2() As Integer
         Get
-            Return Data.Y2
+            Return m_MyData.Y2
         End Get
         Set(ByVal Value As Integer)
-            Data.Y2 = Value
+            m_MyData.Y2 = Value
         End Set
     End Property
     Public Property Direction() As Integer
         Get
-            Return Data.Direction
+            Return m_MyData.Direction
         End Get
         Set(ByVal Value As Integer)
-            Data.Direction = Value
+            m_MyData.Direction = Value
         End Set
     End Property
     Public Property Count() As Integer
         Get
-            Return Data.Count
+            Return m_MyData.Count
         End Get
         Set(ByVal Value As Integer)
-            Data.Count = Value
+            m_MyData.Count = Value
         End Set
     End Property
 End Class

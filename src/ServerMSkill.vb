@@ -12,22 +12,22 @@ Public Class ServerMSkill
 End Class
 
 Public Class SMskillRow
-    Inherits GridRow(Of Globals.SMskill)
+    Inherits TableRow(Of Globals.SMskill)
 
     Public Property ItemID() As Integer
         Get
-            Return Data.ItemID
+            Return m_MyData.ItemID
         End Get
         Set(ByVal Value As Integer)
-            Data.ItemID = Value
+            m_MyData.ItemID = Value
         End Set
     End Property
     Public Property Name() As String
         Get
-            Return Data.Name
+            Return m_MyData.Name
         End Get
         Set(ByVal Value As String)
-            Data.Name = Value
+            m_MyData.Name = Value
         End Set
     End Property
 End Class

@@ -12,102 +12,102 @@ Public Class ServerSkill
 End Class
 
 Public Class SskillRow
-    Inherits GridRow(Of Globals.Sskill)
+    Inherits TableRow(Of Globals.Sskill)
 
     Public Property ItemID() As Integer
         Get
-            Return Data.ItemID
+            Return m_MyData.ItemID
         End Get
         Set(ByVal Value As Integer)
-            Data.ItemID = Value
+            m_MyData.ItemID = Value
         End Set
     End Property
     Public Property Name() As String
         Get
-            Return Data.Name
+            Return m_MyData.Name
         End Get
         Set(ByVal Value As String)
-            Data.Name = Value
+            m_MyData.Name = Value
         End Set
     End Property
     Public Property DamMin() As Integer
         Get
-            Return Data.DamMin
+            Return m_MyData.DamMin
         End Get
         Set(ByVal Value As Integer)
-            Data.DamMin = Value
+            m_MyData.DamMin = Value
         End Set
     End Property
     Public Property DamMax() As Integer
         Get
-            Return Data.DamMax
+            Return m_MyData.DamMax
         End Get
         Set(ByVal Value As Integer)
-            Data.DamMax = Value
+            m_MyData.DamMax = Value
         End Set
     End Property
     Public Property Mana() As Integer
         Get
-            Return Data.Mana
+            Return m_MyData.Mana
         End Get
         Set(ByVal Value As Integer)
-            Data.Mana = Value
+            m_MyData.Mana = Value
         End Set
     End Property
     Public Property Skill() As Integer
         Get
-            Return Data.Skill
+            Return m_MyData.Skill
         End Get
         Set(ByVal Value As Integer)
-            Data.Skill = Value
+            m_MyData.Skill = Value
         End Set
     End Property
     Public Property Range() As Integer
         Get
-            Return Data.Range
+            Return m_MyData.Range
         End Get
         Set(ByVal Value As Integer)
-            Data.Range = Value
+            m_MyData.Range = Value
         End Set
     End Property
     Public Property Unknown() As Integer
         Get
-            Return Data.Unknown
+            Return m_MyData.Unknown
         End Get
         Set(ByVal Value As Integer)
-            Data.Unknown = Value
+            m_MyData.Unknown = Value
         End Set
     End Property
     Public Property DWSM() As Integer
         Get
-            Return Data.DWSM
+            Return m_MyData.DWSM
         End Get
         Set(ByVal Value As Integer)
-            Data.DWSM = Value
+            m_MyData.DWSM = Value
         End Set
     End Property
     Public Property DKBK() As Integer
         Get
-            Return Data.DKBK
+            Return m_MyData.DKBK
         End Get
         Set(ByVal Value As Integer)
-            Data.DKBK = Value
+            m_MyData.DKBK = Value
         End Set
     End Property
     Public Property EME() As Integer
         Get
-            Return Data.EME
+            Return m_MyData.EME
         End Get
         Set(ByVal Value As Integer)
-            Data.EME = Value
+            m_MyData.EME = Value
         End Set
     End Property
     Public Property MG() As Integer
         Get
-            Return Data.MG
+            Return m_MyData.MG
         End Get
         Set(ByVal Value As Integer)
-            Data.MG = Value
+            m_MyData.MG = Value
         End Set
     End Property
 End Class

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class ServerTable(Of S, R As {GridRow(Of S), New})
+Partial Class ServerTable(Of S, R As {TableRow(Of S), New})
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.

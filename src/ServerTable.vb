@@ -7,10 +7,10 @@ Imports System.Windows.Forms
 ''' record S of the table, one column a field. Set filepath and filename before Show; Load reads
 ''' filepath + filename with the form's parser, Save writes the records back with its encoder.
 ''' </summary>
-Public Class ServerTable(Of S, R As {GridRow(Of S), New})
+Public Class ServerTable(Of S, R As {TableRow(Of S), New})
     Inherits System.Windows.Forms.Form
 
-    Private m_file As New GridData(Of R)
+    Private m_file As New TableGridData(Of S, R)
     Friend filename As String
     Friend filepath As String
     Private TableData() As S
@@ -33,7 +33,7 @@ Public Class ServerTable(Of S, R As {GridRow(Of S), New})
         TableData = m_Parse(CommonFunctions.ReadTXTFile(filepath + filename))
         ' Row i is TableData(i); SaveFile writes back by that same index.
         For recno As Integer = 0 To UBound(TableData)
-            m_file.Add(New R With {.Data = TableData(recno), .Parent = m_file})
+            m_file.Add(New R With {.Record = TableData(recno)})
         Next
         DataGrid1.DataSource = m_file
         Dim tableStyle As DataGridTableStyle = m_file.TableStyle(m_Columns)
@@ -51,7 +51,7 @@ Public Class ServerTable(Of S, R As {GridRow(Of S), New})
     Private Sub SaveFile()
         m_file.HasUpdates = False
         For recno As Integer = 0 To m_file.Count - 1
-            TableData(recno) = m_file(recno).Data
+            TableData(recno) = m_file(recno).Record
         Next
         If CommonFunctions.WriteTXTFile(filepath + filename, m_Encode(TableData)) Then
             MsgBox("File Saved")

@@ -22,7 +22,7 @@ Public Class ServerWTF
         m_SWTFfile = New SWTFGridData
         ' Row i is SWTFData(i); SaveFile writes back by that same index.
         For recno As Integer = 0 To UBound(SWTFData)
-            m_SWTFfile.Add(New SWTFRow With {.Data = SWTFData(recno), .Parent = m_SWTFfile})
+            m_SWTFfile.Add(New SWTFRow With {.Record = SWTFData(recno)})
         Next
         DataGrid1.DataSource = m_SWTFfile
         Dim tableStyle As DataGridTableStyle = m_SWTFfile.TableStyle("Number", "Type", "Length", "Message")
@@ -44,7 +44,7 @@ Public Class ServerWTF
     Private Sub SaveFile()
         m_SWTFfile.HasUpdates = False
         For recno As Integer = 0 To m_SWTFfile.Count - 1
-            SWTFData(recno) = m_SWTFfile(recno).Data
+            SWTFData(recno) = m_SWTFfile(recno).Record
             SWTFData(recno).Length = Len(SWTFData(recno).Message)
         Next
         If CommonFunctions.WriteFile(filepath + filename, WTFFunctions.EncodeServerWTF(SWTFData)) Then
@@ -57,100 +57,41 @@ Public Class ServerWTF
     End Sub
 End Class
 
-''' <summary>
-''' The grid's list: rows are only edited, never added or removed, since each row is written back
-''' over the record it was made from. HasUpdates is raised by a row's EndEdit.
-''' </summary>
-Public Class GridData(Of R)
-    Inherits BindingList(Of R)
-    Public HasUpdates As Boolean
-
-    Public Sub New()
-        AllowNew = False
-        AllowRemove = False
-    End Sub
-
-    ''' <summary>
-    ''' A text column per row property named, in a style whose MappingName is this list's type
-    ''' name, the name the grid looks for.
-    ''' </summary>
-    Function TableStyle(ByVal ParamArray names() As String) As DataGridTableStyle
-        Dim style As New DataGridTableStyle With {.MappingName = Me.GetType().Name}
-        For Each name As String In names
-            style.GridColumnStyles.Add(New DataGridTextBoxColumn With {.MappingName = name, .HeaderText = name, .Width = 60})
-        Next
-        Return style
-    End Function
-End Class
-
-''' <summary>
-''' Wraps one record for the grid. It implements IEditableObject so the grid can start, commit or
-''' roll back an edit on a row.
-''' </summary>
-Public Class GridRow(Of T)
-    Implements IEditableObject
-    Public Parent As Object
-    Friend Data As T
-    Private m_BackupData As T
-    Private m_Editing As Boolean
-
-    Public Sub BeginEdit() Implements IEditableObject.BeginEdit
-        If Not m_Editing Then
-            m_BackupData = Data
-            m_Editing = True
-        End If
-    End Sub
-
-    Public Sub CancelEdit() Implements IEditableObject.CancelEdit
-        If m_Editing Then
-            Data = m_BackupData
-            m_Editing = False
-        End If
-    End Sub
-
-    Public Sub EndEdit() Implements IEditableObject.EndEdit
-        If m_Editing Then
-            Parent.HasUpdates = True
-        End If
-        m_Editing = False
-    End Sub
-End Class
-
 Public Class SWTFGridData
-    Inherits GridData(Of SWTFRow)
+    Inherits TableGridData(Of Globals.SLWTF, SWTFRow)
 End Class
 
 Public Class SWTFRow
-    Inherits GridRow(Of Globals.SLWTF)
+    Inherits TableRow(Of Globals.SLWTF)
 
     Public Property Number() As Integer
         Get
-            Return Data.Number
+            Return m_MyData.Number
         End Get
         Set(ByVal Value As Integer)
-            Data.Number = Value
+            m_MyData.Number = Value
         End Set
     End Property
     Public Property Type() As Integer
         Get
-            Return Data.Type
+            Return m_MyData.Type
         End Get
         Set(ByVal Value As Integer)
-            Data.Type = Value
+            m_MyData.Type = Value
         End Set
     End Property
     ' Set from Message on save.
     Public ReadOnly Property Length() As Integer
         Get
-            Return Data.Length
+            Return m_MyData.Length
         End Get
     End Property
     Public Property Message() As String
         Get
-            Return Data.Message
+            Return m_MyData.Message
         End Get
         Set(ByVal Value As String)
-            Data.Message = Value
+            m_MyData.Message = Value
         End Set
     End Property
 End Class
