@@ -53,12 +53,15 @@ Public Class StartTests
     Public Sub PreferencesOkStoresAndCancelDoesNot()
         KeepingSettings(
             Sub()
-                Using dlg As New FenraTo.frmConfig
-                    dlg.Show()
-                    dlg.Controls.Find("ConfigServerPath", True)(0).Text = "/tmp/server1"
-                    dlg.Controls.Find("ConfigClientPath", True)(0).Text = "/tmp/client1"
-                    dlg.cbLang.Text = "Eng"
-                    dlg.Button3.PerformClick()
+                Using answers As New Dialogs
+                    answers.OtherDialog =
+                        Sub(f)
+                            f.Controls.Find("ConfigServerPath", True)(0).Text = "/tmp/server1"
+                            f.Controls.Find("ConfigClientPath", True)(0).Text = "/tmp/client1"
+                            CType(f, FenraTo.frmConfig).cbLang.Text = "Eng"
+                            CType(f, FenraTo.frmConfig).Button3.PerformClick()
+                        End Sub
+                    Dialogs.OpenFromMenu(Of FenraTo.frmConfig)(Function(main) main.Config)
                 End Using
                 Assert.Equal("/tmp/server1", FenraTo.ServerPath)
                 Assert.Equal("Eng", FenraTo.UserLang)
@@ -68,11 +71,14 @@ Public Class StartTests
                     Assert.Equal("Eng", key.GetValue("UserLang"))
                 End Using
 
-                Using dlg As New FenraTo.frmConfig
-                    dlg.Show()
-                    dlg.Controls.Find("ConfigServerPath", True)(0).Text = "/tmp/server2"
-                    dlg.cbLang.Text = "Jap"
-                    dlg.Button4.PerformClick()
+                Using answers As New Dialogs
+                    answers.OtherDialog =
+                        Sub(f)
+                            f.Controls.Find("ConfigServerPath", True)(0).Text = "/tmp/server2"
+                            CType(f, FenraTo.frmConfig).cbLang.Text = "Jap"
+                            CType(f, FenraTo.frmConfig).Button4.PerformClick()
+                        End Sub
+                    Dialogs.OpenFromMenu(Of FenraTo.frmConfig)(Function(main) main.Config)
                 End Using
                 Assert.Equal("/tmp/server1", FenraTo.ServerPath)
                 Assert.Equal("Eng", FenraTo.UserLang)
