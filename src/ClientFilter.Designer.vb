@@ -7,7 +7,7 @@
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.DataGrid1 = New System.Windows.Forms.DataGrid
         Me.btnSave = New System.Windows.Forms.Button
-        ClientTables.LayOutTable(Me, Me.DataGrid1, Me.btnSave)
+        TableGrid.LayOutTable(Me, Me.DataGrid1, Me.btnSave)
         Me.Name = "ClientFilter"
     End Sub
 End Class

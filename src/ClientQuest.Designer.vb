@@ -15,7 +15,7 @@
         Me.DataGrid2 = New System.Windows.Forms.DataGrid
         Me.DataGrid3 = New System.Windows.Forms.DataGrid
         Me.btnSave = New System.Windows.Forms.Button
-        ClientTables.LayOutTable(Me, Me.DataGrid1, Me.btnSave)
+        TableGrid.LayOutTable(Me, Me.DataGrid1, Me.btnSave)
         Me.DataGrid1.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
         Me.ClientSize = New System.Drawing.Size(400, 654)
         Me.DataGrid2.Name = "DataGrid2"

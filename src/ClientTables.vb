@@ -2,9 +2,8 @@ Option Strict Off
 Imports System.ComponentModel
 
 ''' <summary>
-''' What the client table editors share: reading and saving a table file record by record, the
-''' layout of their window, and the grid list and row classes that their own list and row classes
-''' inherit.
+''' What the client table editors share: reading and saving a table file record by record. Their
+''' window layout and grid classes are in TableGrid.vb.
 ''' </summary>
 Public Module ClientTables
 
@@ -33,28 +32,5 @@ Public Module ClientTables
         If WriteLFile(filepath & filename, d) Then
             If Not crc OrElse FixCRC(filepath, filename) Then MsgBox("File Saved")
         End If
-    End Sub
-
-    ''' <summary>
-    ''' A client table editor's window: the grid fills it above a Save button.
-    ''' </summary>
-    Public Sub LayOutTable(ByVal form As Form, ByVal grid As DataGrid, ByVal save As Button)
-        CType(grid, ISupportInitialize).BeginInit()
-        form.SuspendLayout()
-        grid.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
-        grid.CaptionVisible = False
-        grid.Location = New Point(0, 0)
-        grid.Size = New Size(400, 250)
-        grid.Name = "DataGrid1"
-        save.Anchor = AnchorStyles.Bottom
-        save.Location = New Point(152, 260)
-        save.Size = New Size(96, 24)
-        save.Name = "btnSave"
-        save.Text = "Save"
-        form.ClientSize = New Size(400, 294)
-        form.Controls.Add(save)
-        form.Controls.Add(grid)
-        CType(grid, ISupportInitialize).EndInit()
-        form.ResumeLayout(False)
     End Sub
 End Module

@@ -24,37 +24,8 @@ Partial Class ServerTable(Of S, R As {TableRow(Of S), New})
     Private Sub InitializeComponent()
         Me.DataGrid1 = New System.Windows.Forms.DataGrid
         Me.btnSave = New System.Windows.Forms.Button
-        CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.SuspendLayout()
-        '
-        'DataGrid1
-        '
-        Me.DataGrid1.Anchor = System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right
-        Me.DataGrid1.CaptionVisible = False
-        Me.DataGrid1.DataMember = ""
-        Me.DataGrid1.Location = New System.Drawing.Point(0, 0)
-        Me.DataGrid1.Name = "DataGrid1"
-        Me.DataGrid1.Size = New System.Drawing.Size(600, 325)
-        Me.DataGrid1.TabIndex = 0
-        '
-        'btnSave
-        '
-        Me.btnSave.Anchor = System.Windows.Forms.AnchorStyles.Bottom
-        Me.btnSave.Location = New System.Drawing.Point(252, 332)
-        Me.btnSave.Name = "btnSave"
-        Me.btnSave.Size = New System.Drawing.Size(96, 24)
-        Me.btnSave.TabIndex = 1
-        Me.btnSave.Text = "Save"
-        '
-        'ServerTable
-        '
+        TableGrid.LayOutTable(Me, Me.DataGrid1, Me.btnSave, 600, 366)
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.ClientSize = New System.Drawing.Size(600, 366)
-        Me.Controls.Add(Me.btnSave)
-        Me.Controls.Add(Me.DataGrid1)
-        CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.ResumeLayout(False)
-
     End Sub
 
 End Class

@@ -105,3 +105,32 @@ Public Class TableRow(Of T)
         m_Editing = False
     End Sub
 End Class
+
+''' <summary>
+''' The window of a table editor.
+''' </summary>
+Public Module TableGrid
+
+    ''' <summary>
+    ''' The grid fills the form above a Save button, both following the form's size.
+    ''' </summary>
+    Public Sub LayOutTable(ByVal form As Form, ByVal grid As DataGrid, ByVal save As Button, Optional ByVal width As Integer = 400, Optional ByVal height As Integer = 294)
+        CType(grid, ISupportInitialize).BeginInit()
+        form.SuspendLayout()
+        grid.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
+        grid.CaptionVisible = False
+        grid.Location = New Point(0, 0)
+        grid.Size = New Size(width, height - 44)
+        grid.Name = "DataGrid1"
+        save.Anchor = AnchorStyles.Bottom
+        save.Location = New Point((width - 96) \ 2, height - 34)
+        save.Size = New Size(96, 24)
+        save.Name = "btnSave"
+        save.Text = "Save"
+        form.ClientSize = New Size(width, height)
+        form.Controls.Add(save)
+        form.Controls.Add(grid)
+        CType(grid, ISupportInitialize).EndInit()
+        form.ResumeLayout(False)
+    End Sub
+End Module
