@@ -3,7 +3,7 @@
 ''' when the form opens and written back in place on Save.
 ''' </summary>
 Public Class MyGSFunDllWarp
-    Private m_Warpfile As MGSFWarpGridData
+    Private m_Warpfile As New MGSFWarpGridData
     Private MyGSFunWarps() As MGSFFunctions.MYGSWarp
     Private MyPath As String
 
@@ -11,22 +11,10 @@ Public Class MyGSFunDllWarp
         MyPath = ServerPath & "\GameServer\MyGSFun.DLL"
         MyGSFunWarps = MGSFFunctions.GetMYGSWarpInfo(MyPath)
         ' Rows cannot be added or removed: each row is written back over its own record.
-        m_Warpfile = New MGSFWarpGridData With {.AllowNew = False, .AllowRemove = False}
-        For Each w As MGSFFunctions.MYGSWarp In MyGSFunWarps
-            m_Warpfile.Add(New MGSFWarpRow With {.Parent = m_Warpfile, .Warp = w})
+        m_Warpfile.Bind(DataGrid1, MyGSFunWarps, "Name", "Map", "X", "Y")
+        For Each col As DataGridColumnStyle In DataGrid1.TableStyles(0).GridColumnStyles
+            col.Width = IIf(col.MappingName = "Name", 100, 40)
         Next
-        DataGrid1.DataSource = m_Warpfile
-
-        Dim tableStyle As New DataGridTableStyle
-        tableStyle.MappingName = "MGSFWarpGridData"
-        For Each field As String In New String() {"Name", "Map", "X", "Y"}
-            Dim col As New DataGridTextBoxColumn
-            col.MappingName = field
-            col.HeaderText = field
-            col.Width = IIf(field = "Name", 100, 40)
-            tableStyle.GridColumnStyles.Add(col)
-        Next
-        DataGrid1.TableStyles.Add(tableStyle)
     End Sub
 
     Private Sub MyGSFunDllWarp_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
@@ -34,10 +22,7 @@ Public Class MyGSFunDllWarp
     End Sub
 
     Private Sub DataUnload()
-        Dim recno As Integer
-        For recno = 0 To m_Warpfile.Count - 1
-            MyGSFunWarps(recno) = m_Warpfile(recno).Warp
-        Next
+        MyGSFunWarps = m_Warpfile.Records
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
@@ -52,50 +37,48 @@ End Class
 ''' The warps shown in the grid. HasUpdates is set by any edit of a row.
 ''' </summary>
 Public Class MGSFWarpGridData
-    Inherits System.ComponentModel.BindingList(Of MGSFWarpRow)
-    Public HasUpdates As Boolean
+    Inherits TableGridData(Of MGSFFunctions.MYGSWarp, MGSFWarpRow)
 End Class
 
 ''' <summary>
 ''' Wraps one MYGSWarp for the grid; its Offset is kept for the write back.
 ''' </summary>
 Public Class MGSFWarpRow
-    Friend Parent As MGSFWarpGridData
-    Friend Warp As MGSFFunctions.MYGSWarp
+    Inherits TableRow(Of MGSFFunctions.MYGSWarp)
 
     Public Property Name() As String
         Get
-            Return Warp.Name
+            Return m_MyData.Name
         End Get
         Set(ByVal Value As String)
-            Warp.Name = Value
+            m_MyData.Name = Value
             Parent.HasUpdates = True
         End Set
     End Property
     Public Property Map() As Integer
         Get
-            Return Warp.Map
+            Return m_MyData.Map
         End Get
         Set(ByVal Value As Integer)
-            Warp.Map = Value
+            m_MyData.Map = Value
             Parent.HasUpdates = True
         End Set
     End Property
     Public Property X() As Integer
         Get
-            Return Warp.X
+            Return m_MyData.X
         End Get
         Set(ByVal Value As Integer)
-            Warp.X = Value
+            m_MyData.X = Value
             Parent.HasUpdates = True
         End Set
     End Property
     Public Property Y() As Integer
         Get
-            Return Warp.Y
+            Return m_MyData.Y
         End Get
         Set(ByVal Value As Integer)
-            Warp.Y = Value
+            m_MyData.Y = Value
             Parent.HasUpdates = True
         End Set
     End Property
