@@ -41,6 +41,23 @@ Public Module TXTFunctions
     End Function
 
     ''' <summary>
+    ''' Each run of lines with one section number becomes a section: the number on a line of its
+    ''' own, the lines and "end".
+    ''' </summary>
+    Private Function Sections(ByVal numbers() As Integer, ByVal lines() As String) As ArrayList
+        Dim result As New ArrayList
+        For i As Integer = 0 To UBound(lines)
+            If i = 0 OrElse numbers(i) <> numbers(i - 1) Then
+                If i > 0 Then result.Add("end")
+                result.Add(numbers(i).ToString)
+            End If
+            result.Add(lines(i))
+        Next
+        If UBound(lines) >= 0 Then result.Add("end")
+        Return result
+    End Function
+
+    ''' <summary>
     ''' One record of the given structure a line, its fields 0 to last set in the order the
     ''' structure declares them from the line's fields in turn.
     ''' </summary>
@@ -113,20 +130,12 @@ Public Module TXTFunctions
     ''' its item lines and "end".
     ''' </summary>
     Public Function EncodeServerItem(ByVal items() As Sitem, ByVal header As String) As String()
-        Dim result As New ArrayList
-        result.Add(header)
-        For i As Integer = 0 To UBound(items)
-            With items(i)
-                If i = 0 OrElse .Category <> items(i - 1).Category Then
-                    If i > 0 Then result.Add("end")
-                    result.Add(.Category.ToString)
-                End If
-                result.Add(Line(.ItemID, .Cols, .Rows, .HasSerial, .HasExcellent, .CanDrop, .Name, _
-                    .DropLevel, .DamMin, .DamMax, .Speed, .Dur, .MDur, .Strength, .Agility, .DWSM, _
-                    .DKBK, .EME, .MG))
-            End With
-        Next
-        If UBound(items) >= 0 Then result.Add("end")
+        Dim result As ArrayList = Sections(Array.ConvertAll(items, Function(item) item.Category), _
+            Array.ConvertAll(items, Function(item) Line(item.ItemID, item.Cols, item.Rows, item.HasSerial, _
+                item.HasExcellent, item.CanDrop, item.Name, item.DropLevel, item.DamMin, item.DamMax, _
+                item.Speed, item.Dur, item.MDur, item.Strength, item.Agility, item.DWSM, item.DKBK, _
+                item.EME, item.MG)))
+        result.Insert(0, header)
         Return result.ToArray(GetType(String))
     End Function
 
@@ -301,18 +310,8 @@ Public Module TXTFunctions
     ''' Each run of records of one Type becomes a section: its number, its records and "end".
     ''' </summary>
     Public Function EncodeServerMSB(ByVal spawns() As SMonSB) As String()
-        Dim result As New ArrayList
-        For i As Integer = 0 To UBound(spawns)
-            With spawns(i)
-                If i = 0 OrElse .Type <> spawns(i - 1).Type Then
-                    If i > 0 Then result.Add("end")
-                    result.Add(.Type.ToString)
-                End If
-                result.Add(Line(.Number, .Map, .Distance, .X1, .Y1, .X2, .Y2, .Direction, .Count))
-            End With
-        Next
-        If UBound(spawns) >= 0 Then result.Add("end")
-        Return result.ToArray(GetType(String))
+        Return Sections(Array.ConvertAll(spawns, Function(s) s.Type), Array.ConvertAll(spawns, _
+            Function(s) Line(s.Number, s.Map, s.Distance, s.X1, s.Y1, s.X2, s.Y2, s.Direction, s.Count))).ToArray(GetType(String))
     End Function
 
     ''' <summary>
@@ -341,16 +340,8 @@ Public Module TXTFunctions
     ''' Each run of items of one Category becomes a section: its number, its items and "end".
     ''' </summary>
     Public Function EncodeServerMItem(ByVal items() As SMitem) As String()
-        Dim result As New ArrayList
-        For i As Integer = 0 To UBound(items)
-            If i = 0 OrElse items(i).Category <> items(i - 1).Category Then
-                If i > 0 Then result.Add("end")
-                result.Add(items(i).Category.ToString)
-            End If
-            result.Add(Line(items(i).ItemID, items(i).Name))
-        Next
-        If UBound(items) >= 0 Then result.Add("end")
-        Return result.ToArray(GetType(String))
+        Return Sections(Array.ConvertAll(items, Function(item) item.Category), _
+            Array.ConvertAll(items, Function(item) Line(item.ItemID, item.Name))).ToArray(GetType(String))
     End Function
 
     ''' <summary>
