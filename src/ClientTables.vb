@@ -1,5 +1,4 @@
 Option Strict Off
-Imports System.ComponentModel
 
 ''' <summary>
 ''' What the client table editors share: reading and saving a table file record by record. Their
