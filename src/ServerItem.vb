@@ -593,6 +593,12 @@ Public Class SItemFileGridData
     Inherits BindingList(Of SItemFileRow)
     Public HasUpdates As Boolean
 
+    ' No rows added or removed from the grid: DataUnload copies row i back to record i.
+    Public Sub New()
+        AllowNew = False
+        AllowRemove = False
+    End Sub
+
     Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As SItemFileRow)
         item.Parent = Me
         MyBase.InsertItem(index, item)

@@ -396,8 +396,9 @@ Public Class ServerMonster
 
         ' Checking hti.Row < bm.Count keeps clicks on the empty new-row line at the bottom from
         ' being toggled.
-        If afterCurrentCellChanged AndAlso hti.Row < bm.Count AndAlso hti.Type = DataGrid.HitTestType.Cell AndAlso (hti.Column = COLUMN_ALLOWBUY Or hti.Column = COLUMN_ALLOWSELL Or hti.Column = COLUMN_ENABLED) Then
-            ' The cell must hold a value convertible to Boolean, or the CType conversion throws.
+        If afterCurrentCellChanged AndAlso hti.Row < bm.Count AndAlso hti.Type = DataGrid.HitTestType.Cell AndAlso (hti.Column = COLUMN_ALLOWBUY Or hti.Column = COLUMN_ALLOWSELL Or hti.Column = COLUMN_ENABLED) AndAlso TypeOf DataGrid1.Item(hti.Row, hti.Column) Is Boolean Then
+            ' Only a Boolean cell is toggled; the monster grid's columns 4 to 6 (HP, MP, Min Dmg)
+            ' hold numbers, so a click there just selects the cell.
             DataGrid1.Item(hti.Row, hti.Column) = CType(Not CType(DataGrid1.Item(hti.Row, hti.Column), Boolean), Object)
         End If
 
@@ -443,6 +444,12 @@ End Class
 Public Class SmonFileGridData
     Inherits System.ComponentModel.BindingList(Of SmonFileRow)
     Public HasUpdates As Boolean
+
+    ' No rows added or removed from the grid: DataUnload copies row x back to record x.
+    Public Sub New()
+        AllowNew = False
+        AllowRemove = False
+    End Sub
 
     Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As SmonFileRow)
         item.Parent = Me
