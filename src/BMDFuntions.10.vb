@@ -12,7 +12,8 @@ Partial Public Module BMDFuntions
         ReDim ret(maxrecord - 1)
 
         Dim i As Integer
-        For i = 0 To UBound(rawdata) Step recordsize
+        ' The last 4 bytes are trailing padding and are not read as a record.
+        For i = 0 To UBound(rawdata) - 4 Step recordsize
         With ret(icount)
             ' Each record is seven 4-byte fields in the order ID, A to F. Each field's bytes are
             ' passed in file order.

@@ -391,9 +391,6 @@ Public Class ClientItemOption
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
-        ' The flag is cleared before anything is written, so Closing will not prompt again even if
-        ' the write below fails.
-        DataGrid1.DataSource.HasUpdates = False
         Dim tempcursor As Object = Cursor.Current
         Cursor.Current = Cursors.WaitCursor
         DataUnload()
@@ -405,7 +402,9 @@ Public Class ClientItemOption
         filedata = BMDFuntions.EncryptSBMD(b, 76, 0, 2)
         Cursor.Current = tempcursor
         If CommonFunctions.WriteLFile(filepath, filedata) Then
-            If CommonFunctions.FixCRC(Me.filepath, Me.filename) Then MsgBox("File Saved")
+            ' The flag is cleared only once the file is written, so Closing still offers to save
+            ' after a failed write.
+            If CommonFunctions.FixCRC(Me.filepath, Me.filename) Then MsgBox("File Saved") : DataGrid1.DataSource.HasUpdates = False
         End If
     End Sub
 
@@ -476,10 +475,6 @@ Public Class ClientItemOption
             CommonFunctions.WriteTXTFile(ExportSave.FileName, outputarray)
             MsgBox("File Exported To" & vbLf & vbCr & ExportSave.FileName)
         End If
-
-        ' Once this is cleared, Closing no longer offers to save. Edits copied into p by
-        ' DataUnload reach the file only through Save.
-        DataGrid1.DataSource.HasUpdates = False
     End Sub
 
 

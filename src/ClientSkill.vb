@@ -392,8 +392,6 @@ Public Class ClientSkill
 #End Region
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
-        ' Cleared first so that closing after this save does not prompt again.
-        DataGrid1.DataSource.HasUpdates = False
         Dim temp As Object
         temp = System.Windows.Forms.Cursor.Current
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -405,6 +403,9 @@ Public Class ClientSkill
         If WriteLFile(path, d) Then
             If FixCRC(filepath, filename) Then
                 MsgBox("File Saved")
+                ' Cleared only once the file is written, so that closing after this save does not
+                ' prompt again, but does after a failed one.
+                DataGrid1.DataSource.HasUpdates = False
             End If
         End If
     End Sub
@@ -455,7 +456,6 @@ Public Class ClientSkill
             WriteTXTFile(ExportSave.FileName, s)
             MsgBox("File Exported To" & vbLf & vbCr & ExportSave.FileName)
         End If
-        DataGrid1.DataSource.HasUpdates = False
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

@@ -42,11 +42,12 @@ Public Module CommonFunctions
             FileGet(1, lfileContent)
         End While
         FileClose(1)
+        sfileContent = System.Text.Encoding.Default.GetString(lfileContent)
         Return sfileContent
     End Function
 
     ''' <summary>
-    ''' The return value is always 1.
+    ''' Returns 1 once the file is written, 0 when opening or writing it failed.
     ''' </summary>
     Function WriteFile(ByVal filename As String, ByVal filedata As String)
         Dim info As System.IO.FileInfo = GetFileInfo(filename)
@@ -56,13 +57,15 @@ Public Module CommonFunctions
         length = Len(filedata)
 
         ' On Error Resume Next stays active for the rest of the function. A failed move, such as
-        ' when the .bak already exists, is skipped silently, and so is any later open or write
-        ' error. A file left by a failed move is deleted, as Binary mode would not shorten it.
+        ' when the .bak already exists, is skipped silently; a later open or write error makes the
+        ' function return 0. A file left by a failed move is deleted, as Binary mode would not
+        ' shorten it.
         If info.Exists() Then
             'always create backup of file
             On Error Resume Next
             System.IO.File.Move(filename, filename + ".bak")
         End If
+        Err.Clear()
 
         System.IO.File.Delete(filename)
         FileOpen(1, filename, OpenMode.Binary)
@@ -70,23 +73,25 @@ Public Module CommonFunctions
             FilePut(1, (Mid(filedata, position, 1)))
         Next
         FileClose(1)
-        Return (1)
+        Return IIf(Err.Number = 0, 1, 0)
     End Function
 
     Function WriteLFile(ByVal filename As String, ByVal fb As Array)
         Dim info As System.IO.FileInfo = GetFileInfo(filename)
 
-        ' The backup and error handling work as in WriteFile.
+        ' The backup, the error handling and the return value work as in WriteFile.
         If info.Exists() Then
             'always create backup of file
             On Error Resume Next
             System.IO.File.Move(filename, filename + ".bak")
         End If
+        Err.Clear()
 
+        System.IO.File.Delete(filename)
         FileOpen(1, filename, OpenMode.Binary)
         FilePut(1, fb)
         FileClose(1)
-        Return (1)
+        Return IIf(Err.Number = 0, 1, 0)
     End Function
 
     Function WriteSFile(ByVal filename As String, ByVal filedata As String)
@@ -97,11 +102,13 @@ Public Module CommonFunctions
             On Error Resume Next
             System.IO.File.Move(filename, filename + ".bak")
         End If
+        Err.Clear()
 
+        System.IO.File.Delete(filename)
         FileOpen(1, filename, OpenMode.Binary)
         FilePut(1, filedata)
         FileClose(1)
-        Return (1)
+        Return IIf(Err.Number = 0, 1, 0)
     End Function
 
     ''' <summary>
@@ -146,18 +153,20 @@ Public Module CommonFunctions
         ' Every slot from 0 to the upper bound is written with CR LF, including an empty last one.
         filelength = UBound(filedata)
 
+        ' A failed move is skipped and a failed open or write returns 0, as in WriteFile.
         If info.Exists() Then
             'always create backup of file
             On Error Resume Next
             System.IO.File.Move(filename, filename + ".bak")
         End If
+        Err.Clear()
 
         FileOpen(1, filename, OpenMode.Output)
         For position = 0 To filelength
             Print(1, filedata(position) & Chr(13) & Chr(10))
         Next
         FileClose(1)
-        Return (1)
+        Return IIf(Err.Number = 0, 1, 0)
     End Function
 
     ''' <summary>
@@ -191,9 +200,9 @@ Public Module CommonFunctions
         If a = 255 And b = 255 And c = 255 And d = 255 Then
             Return -1
         End If
-        ' A top byte above 128 marks a negative value whose magnitude uses the rest. Bytes
+        ' A top byte of 128 or above marks a negative value whose magnitude uses the rest. Bytes
         ' 5,0,0,129 give -16777221.
-        If d > 128 Then
+        If d >= 128 Then
             d -= 128
             plusminus = -1
         End If
@@ -232,7 +241,7 @@ Public Module CommonFunctions
             Return -1
         End If
         ' Bytes 10,129 give -(10 + 256) = -266.
-        If d > 128 Then
+        If d >= 128 Then
             d -= 128
             plusminus = -1
         End If
@@ -298,6 +307,7 @@ Public Module CommonFunctions
         Select Case filenam
             Case "" 'if user presses cancel, filename returned will be blank.  return blank filename and path.
                 Dim dead As New FileData
+                filedialog.Dispose()
                 Return dead
             Case Else
                 ' This splits at each backslash. "C:\Games\data\x.bin" gives the path

@@ -118,7 +118,8 @@ Public Class EventBag
     Private Function GetLookupInfo(ByVal Name As String) As System.Array
 
         Dim Tmp(1) As Integer
-        Tmp(0) = CInt(Tmp(1) = -1)
+        ' No match leaves -1, -1, which marks the slot empty.
+        Tmp(0) = -1 : Tmp(1) = -1
 
         For X As Integer = 0 To UBound(SRItemData)
             If SRItemData(X).Name = Name Then
@@ -196,6 +197,9 @@ Public Class EventBag
     End Sub
 
     Private Sub cbItems_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbItems.SelectedValueChanged
+        ' The slot's own name, as shown when the slot is viewed, keeps its item even when another
+        ' item has the same name.
+        If cbItems.Text = GetLookupName(SRShopData(Convert.ToInt32(csRecord.Value - 1)).Type, CInt(SRShopData(Convert.ToInt32(csRecord.Value - 1)).Num)) Then Exit Sub
         Dim tTmp As Integer() = CType(GetLookupInfo(cbItems.Text), Integer())
         SRShopData(Convert.ToInt32(csRecord.Value - 1)).Type = tTmp(0)
         SRShopData(Convert.ToInt32(csRecord.Value - 1)).Num = CStr(tTmp(1))

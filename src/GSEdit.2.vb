@@ -23,11 +23,12 @@ Partial Public Class GSEdit
         txtGSVersion.Text = GSver
 
         ' With an anchor of 0, the negative offsets below would index before the start of fb, so
-        ' loading is skipped and saving is blocked.
+        ' loading is skipped and saving and reloading are blocked.
         If baseoffset <> 0 Then
             LoadFormData()
         Else
             btnSave.Enabled = False
+            btnReLoad.Enabled = False
             MsgBox("GameServer is either Packed or Corrupt")
         End If
         hasupdates = False

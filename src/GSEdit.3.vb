@@ -269,10 +269,11 @@ Partial Public Class GSEdit
 #End Region
 #Region "  Validating Events  "
     Private Sub txtBC1Max_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtBC1Max.Validating
-        ' CInt throws an InvalidCastException when the box is empty or not numeric, for example
-        ' after the user clears it. The max level is read fresh at each check, so lowering it
-        ' later does not re-check values already accepted. A value equal to the max level passes.
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        ' A box left empty or not numeric, for example after the user clears it, is refused; a
+        ' max level box without a number checks nothing else. The max level is read fresh at each
+        ' check, so lowering it later does not re-check values already accepted. A value equal to
+        ' the max level passes.
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             ' Cancelling keeps focus in this box until its value is no higher than the max level.
             ' Min and Max are not compared with each other here.
@@ -280,79 +281,79 @@ Partial Public Class GSEdit
         End If
     End Sub
     Private Sub txtBC1Min_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtBC1Min.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtBC2Max_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtBC2Max.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtBC2Min_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtBC2Min.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtBC3Max_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtBC3Max.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtBC3Min_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtBC3Min.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtBC4Max_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtBC4Max.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtBC4Min_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtBC4Min.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtBC5Max_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtBC5Max.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtBC5Min_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtBC5Min.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtBC6Max_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtBC6Max.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtBC6Min_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtBC6Min.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtBC7Max_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtBC7Max.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtBC7Min_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtBC7Min.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
@@ -412,61 +413,61 @@ Partial Public Class GSEdit
     ''' value equal to the max passes.
     ''' </summary>
     Private Sub txtMGBC1Max_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMGBC1Max.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtMGBC1Min_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMGBC1Min.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtMGBC2Max_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMGBC2Max.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtMGBC2Min_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMGBC2Min.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtMGBC3Max_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMGBC3Max.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtMGBC3Min_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMGBC3Min.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtMGBC4Max_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMGBC4Max.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtMGBC4Min_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMGBC4Min.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtMGBC5Max_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMGBC5Max.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
     Private Sub txtMGBC5Min_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMGBC5Min.Validating
-        If CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CInt(sender.Text) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If

@@ -11,9 +11,9 @@ Partial Public Class GSEdit
     ''' </summary>
     Private Sub txtMGBC6Max_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMGBC6Max.Validating
         ' Both conversions use VB rounding, so "400.5" becomes 400 and passes. Empty or
-        ' non-numeric text in either box throws InvalidCastException, which this handler does not
-        ' catch.
-        If CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
+        ' non-numeric text in this box is refused; in the max level box it leaves nothing to
+        ' compare with.
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             ' Cancelling keeps focus in this box until the value is brought down. By then
             ' TextChanged has already set hasupdates.
@@ -26,21 +26,21 @@ Partial Public Class GSEdit
     ''' paired Max box.
     ''' </summary>
     Private Sub txtMGBC6Min_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMGBC6Min.Validating
-        If CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
 
     Private Sub txtMGBC7Max_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMGBC7Max.Validating
-        If CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
 
     Private Sub txtMGBC7Min_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMGBC7Min.Validating
-        If CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
@@ -110,49 +110,49 @@ Partial Public Class GSEdit
     ''' Same check as the MGBC handlers above, applied to the DS level boxes.
     ''' </summary>
     Private Sub txtDS1Max_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtDS1Max.Validating
-        If CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
 
     Private Sub txtDS1Min_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtDS1Min.Validating
-        If CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
 
     Private Sub txtDS2Max_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtDS2Max.Validating
-        If CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
 
     Private Sub txtDS2Min_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtDS2Min.Validating
-        If CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
 
     Private Sub txtDS3Max_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtDS3Max.Validating
-        If CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
 
     Private Sub txtDS3Min_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtDS3Min.Validating
-        If CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If
     End Sub
 
     Private Sub txtDS4Min_Validating(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtDS4Min.Validating
-        If CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
+        If Not IsNumeric(sender.Text) OrElse IsNumeric(txtMaxLvl.Text) AndAlso CType(sender.Text, Integer) > CInt(txtMaxLvl.Text) Then
             MsgBox("Value Must Not Be Higher Than Max Level")
             e.Cancel = True
         End If

@@ -5,8 +5,8 @@ Public Module GSFunctions
         Dim i, j As Integer
         Dim matched As Boolean
 
-        ' UBound(pattern) is 8, so only offsets 0, 8, 16… are tested.
-        For i = 0 To UBound(fb) Step UBound(pattern)
+        ' Every offset is tested, as the signature may begin at any byte.
+        For i = 0 To UBound(fb)
             ' Stops before fb(i + j) would read past the array's end.
             If i + UBound(pattern) > UBound(fb) Then
                 matched = False
@@ -14,7 +14,7 @@ Public Module GSFunctions
             End If
             matched = True
             For j = 0 To UBound(pattern)
-                If pattern(j) <> fb(i + j) Then matched = False
+                If pattern(j) <> fb(i + j) Then matched = False : Exit For
             Next
             If matched Then
                 ver = i

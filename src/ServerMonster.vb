@@ -418,9 +418,6 @@ Public Class ServerMonster
     Private m_Smonfile As System.ComponentModel.IBindingList
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim RawTEXTData() As String
-        ' Cleared before writing, so closing afterwards does not ask again unless further edits
-        ' set it.
-        DataGrid1.DataSource.HasUpdates = False
 
         Dim oldCursor As Object
         oldCursor = System.Windows.Forms.Cursor.Current
@@ -432,7 +429,9 @@ Public Class ServerMonster
 
         RawTEXTData = TXTFunctions.EncodeServerMonster(SRMonData, "")
         System.Windows.Forms.Cursor.Current = CType(oldCursor, System.Windows.Forms.Cursor)
-        If CommonFunctions.WriteTXTFile(funcParameters, RawTEXTData) Then MsgBox("File Saved")
+        ' Cleared once written, so closing afterwards does not ask again unless further edits set
+        ' it, and a failed write still leaves the edits to the prompt.
+        If CommonFunctions.WriteTXTFile(funcParameters, RawTEXTData) Then MsgBox("File Saved") : DataGrid1.DataSource.HasUpdates = False
     End Sub
 
 End Class

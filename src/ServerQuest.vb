@@ -12,7 +12,8 @@ Public Class ServerQuest
 
 
     ''' <summary>
-    ''' Edit handlers set this. Only the Closing handler reads it.
+    ''' Edit handlers set this, and showing a quest puts it back as it was. Only the Closing
+    ''' handler reads it to ask.
     ''' </summary>
     Private hasupdates As Boolean = False
     Dim SQ(200) As Globals.SQuest
@@ -274,11 +275,15 @@ Public Class ServerQuest
 
 
         'load data
+        ' Showing the quest fires the edit handlers, so the flag is put back afterwards and viewing
+        ' is not counted as a change.
+        Dim savedupdates As Boolean = hasupdates
         LoadGen()
         ' Both index maximums were set just above, so the empty-count check in LoadParam and
         ' LoadReq sees this quest's counts.
         LoadParam(0)
         LoadReq(0)
+        hasupdates = savedupdates
 
     End Sub
 
@@ -290,6 +295,7 @@ Public Class ServerQuest
         LoadParam(Me.ParamNum.Value)
     End Sub
     Private Sub QName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles QName.TextChanged
+        If Me.QuestList.SelectedItems.Count = 0 Then Exit Sub
 
         Me.QuestList.SelectedItems(0).SubItems(5).Text = Me.QName.Text
         SQ(Me.selectedquest).name = Me.QName.Text
@@ -297,6 +303,7 @@ Public Class ServerQuest
     End Sub
 
     Private Sub QNPC_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles QNPC.TextChanged
+        If Me.QuestList.SelectedItems.Count = 0 Then Exit Sub
         Me.QuestList.SelectedItems(0).SubItems(4).Text = Me.QNPC.Text
         ' Val reads only the leading number. "12a" gives 12, and an empty box gives 0.
         SQ(Me.selectedquest).npc = Val(Me.QNPC.Text)
@@ -304,6 +311,7 @@ Public Class ServerQuest
     End Sub
 
     Private Sub QType_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles QType.TextChanged
+        If Me.QuestList.SelectedItems.Count = 0 Then Exit Sub
         Me.QuestList.SelectedItems(0).SubItems(1).Text = Me.QType.Text
         SQ(Me.selectedquest).type = Val(Me.QType.Text)
         hasupdates = True
@@ -313,6 +321,7 @@ Public Class ServerQuest
     ''' This runs when focus leaves the spinner, not on each step of the spinner.
     ''' </summary>
     Private Sub QNumParam_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles QNumParam.Validated
+        If Me.QuestList.SelectedItems.Count = 0 Then Exit Sub
         Me.QuestList.SelectedItems(0).SubItems(2).Text = CType(Me.QNumParam.Value, String)
         SQ(Me.selectedquest).params = Me.QNumParam.Value
         ' For example, 3 parameters give indices 0 to 2, and 0 parameters give -1, which disables
@@ -323,6 +332,7 @@ Public Class ServerQuest
     End Sub
 
     Private Sub QNumReq_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles QNumReq.Validated
+        If Me.QuestList.SelectedItems.Count = 0 Then Exit Sub
         Me.QuestList.SelectedItems(0).SubItems(3).Text = CType(Me.QNumReq.Value, String)
         SQ(Me.selectedquest).requires = Me.QNumReq.Value
         ' A requirement count of 0 gives -1, which disables the requirement fields.
@@ -523,6 +533,11 @@ Public Class ServerQuest
     End Sub
 
     'Reqs
+    Private Sub ReqCond_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReqCond.Validated
+        SQ(Me.selectedquest).require(Me.ReqNum.Value).reqnum = Val(Me.ReqCond.Text)
+        hasupdates = True
+    End Sub
+
     Private Sub ReqCType_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReqCType.Validated
         ' The value is stored into the requirement at ReqNum.Value when focus leaves the box.
         SQ(Me.selectedquest).require(Me.ReqNum.Value).chartype = Val(Me.ReqCType.Text)
@@ -557,8 +572,9 @@ Public Class ServerQuest
         arrinput = TXTFunctions.EncodeServerQuest(SQ)
         If CommonFunctions.WriteTXTFile(Me.filepath & Me.filename, arrinput) Then
             MsgBox(Me.filename & " Saved")
+            hasupdates = False
         End If
-        ' Close raises the Closing handler, which checks hasupdates again.
+        ' Close raises the Closing handler, which asks again only if the write failed.
         Me.Close()
     End Sub
 

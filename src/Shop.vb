@@ -250,6 +250,9 @@ Public Class Shop
 
         Dim info() As Integer
 
+        ' The slot's own name, as shown when the slot is viewed, keeps its item even when another
+        ' item has the same name.
+        If cbItems.Text = GetLookupName(SRShopData(csRecord.Value - 1).Type, SRShopData(csRecord.Value - 1).Num) Then Exit Sub
         info = GetLookupInfo(cbItems.Text)
         SRShopData(csRecord.Value - 1).Type = info(0)
         SRShopData(csRecord.Value - 1).Num = info(1)

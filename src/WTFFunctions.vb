@@ -19,7 +19,8 @@ Public Module WTFFunctions
         SWTFHeader = Left(filedata, packposition)
         'OK...were off...parse it..set where to start at
         lastarraypos = 0
-        For datapos = packposition + 1 To filelength
+        ' A record starts only where its 4 bytes of number, type and length fit in the data.
+        For datapos = packposition + 1 To filelength - 3
             'check to see if we need to increase the array size
             If lastarraypos > UBound(WTFstorage) Then
                 q = UBound(WTFstorage)
@@ -81,7 +82,8 @@ Public Module WTFFunctions
         SWTFHeader = Left(filedata, packposition)
         'OK...were off...parse it..set where to start at
         lastarraypos = 0
-        For datapos = packposition + 1 To filelength
+        ' A record starts only where its 4 bytes of number, type and length fit in the data.
+        For datapos = packposition + 1 To filelength - 3
             'check to see if we need to increase the array size
             If lastarraypos > UBound(WTFstorage) Then
                 q = UBound(WTFstorage)
@@ -108,7 +110,7 @@ Public Module WTFFunctions
             datapos += 3 + num4
             lastarraypos = lastarraypos + 1
         Next datapos
-        ReDim Preserve WTFstorage(lastarraypos)
+        ReDim Preserve WTFstorage(lastarraypos - 1)
         Return WTFstorage
     End Function
 

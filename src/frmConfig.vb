@@ -54,6 +54,8 @@ Public Class frmConfig
     End Sub
 
 	Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        ' Rereads the stored settings, so a toggled test-version box is undone in memory too.
+        Call CheckBaseReg()
         ' Destroy dialog
         Me.Close()
     End Sub
@@ -64,8 +66,8 @@ Public Class frmConfig
         Dim RegNames() As String
         Dim i As Integer
 
-        ' Writable access to the machine-wide hive needs rights to change it.
-        regkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE", True)
+        ' Reading needs no rights to change the machine-wide hive; only creating the key does.
+        regkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE")
 
         RegNames = regkey.GetSubKeyNames()
         For i = 0 To UBound(RegNames)
@@ -73,14 +75,14 @@ Public Class frmConfig
         Next
 
         If keyFound = False Then
-            regkey.CreateSubKey("VeldaRen")
+            Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\VeldaRen").Close()
         End If
 
         regkey.Close()
 
         ' Reopened after the create step so the key is found on a first run too; missing values
         ' fall back to the given defaults.
-        regkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\VeldaRen", True)
+        regkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\VeldaRen")
 
         'ReRead values
         ServerPath = regkey.GetValue("Serverpath", "")
@@ -108,8 +110,7 @@ Public Class frmConfig
     End Sub
 
     ''' <summary>
-    ''' The flag changes as soon as the box is toggled, so Cancel leaves it changed in memory,
-    ''' though not saved.
+    ''' The flag changes as soon as the box is toggled; Cancel puts back the stored one.
     ''' </summary>
     Private Sub clienttest_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles clienttest.CheckedChanged
         If clienttest.Checked = True Then

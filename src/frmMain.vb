@@ -22,6 +22,7 @@ Public Class frmMain
 		Dim frmConfigdlg As New frmConfig
 		
 		frmConfigdlg.ShowDialog()
+		frmConfigdlg.Dispose()
 	End Sub
 	
 	Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
@@ -365,6 +366,7 @@ Public Class frmMain
 	Private Sub menuABOUT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuABOUT.Click
 		Dim AboutForm As New About
 		AboutForm.ShowDialog()
+		AboutForm.Dispose()
 	End Sub
 	
 	Private Sub menuSSHOP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuSSHOP.Click
@@ -397,10 +399,9 @@ Public Class frmMain
 		Dim RegKeyOut As Boolean
 		
 		regkey = Microsoft.Win32.Registry.LocalMachine
-		' The key is opened writable because a missing subkey may be created below. Under HKLM
-		' that needs rights to the key; without them this call throws, and the form's Load fails
-		' with it.
-		regkey = regkey.OpenSubKey("SOFTWARE", True)
+		' The key is opened for reading, which needs no rights to change HKLM; only creating a
+		' missing subkey below does.
+		regkey = regkey.OpenSubKey("SOFTWARE")
 		Dim value() As String
 		value = regkey.GetSubKeyNames()
 		Dim x As Integer
@@ -418,13 +419,13 @@ Public Class frmMain
 		Next x
 		
 		If RegKeyOut = False Then
-			regkey.CreateSubKey("VeldaRen")
+			Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\VeldaRen").Close()
 		End If
 		
 		regkey.Close()
 		
 		' The key is reopened by full path because the SOFTWARE handle was closed above.
-		regkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\VeldaRen", True)
+		regkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\VeldaRen")
 		' Missing paths come back as "". Every editor path then starts with "\", which is a
 		' root-relative path on the current drive, not an error. For example, ServerPath "C:\Srv"
 		' gives "C:\Srv\" & SDATA & "\" for the message files.

@@ -106,6 +106,15 @@ Public Class ClientTablesTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A monster skill file may end in 4 trailing bytes; they make no record of their own.
+    ''' </summary>
+    <Fact>
+    Public Sub MonsterSkillTrailerIsNoRecord()
+        ClientFile("Data/Local/MonsterSkill.bmd", Table(28, 4, 4, "5"))
+        SavesAnEdit("MenuItem5", 2, 1, "ASkill", "5", "6")
+    End Sub
+
     <Fact>
     Public Sub ClosingAnEditedTableAsksAndSaves()
         ClientFile("Data/Local/Text.bmd", Table(300, 0, 0, "Second"))
@@ -195,9 +204,12 @@ Public Class ClientTablesTests
         Dim out As String = Dialogs.TempFolder() & "/skill.txt"
         Using answers As New Dialogs
             Dim editor = Dialogs.OpenFromMenu(Of FenraTo.ClientSkill)(Function(main) main.MenuCSkill)
+            Edit(editor, 1, "Level", "20")
             Choose(answers, out)
             editor.Button1.PerformClick()
             editor.Close()
+            ' An export is no save: closing still asks to save the edit.
+            Assert.Contains(answers.Texts, Function(t) t.Contains("Save Changes?"))
         End Using
         Dim lines() As String = IO.File.ReadAllLines(out)
         Assert.Equal(2, lines.Length)
@@ -234,9 +246,12 @@ Public Class ClientTablesTests
             editor.Close()
 
             editor = Dialogs.OpenFromMenu(Of FenraTo.ClientItemOption)(Function(main) main.MenuItem8)
+            Edit(editor, 1, "bytea", "5")
             Choose(answers, out)
             editor.Button1.PerformClick()
             editor.Close()
+            ' An export is no save: closing still asks to save the edit.
+            Assert.Contains(answers.Texts, Function(t) t.Contains("Save Changes?"))
         End Using
         Dim fields() As String = IO.File.ReadAllLines(out)(1).Split(vbTab)
         Assert.Equal("Renamed", fields(1).TrimEnd())

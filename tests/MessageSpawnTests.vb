@@ -76,6 +76,27 @@ Public Class MessageSpawnTests
     End Sub
 
     ''' <summary>
+    ''' A file that can be neither moved nor written (made immutable) is not reported saved.
+    ''' </summary>
+    <Fact>
+    Public Sub SavingALockedFileSaysNothingSaved()
+        Dim path As String = WriteWTF("Hello")
+        Try
+            Using answers As New Dialogs
+                Dim editor = OpenWTF()
+                Process.Start("chattr", "+i " & path).WaitForExit()
+                EditCell(editor.DataGrid1, 0, 3, "Changed")
+                editor.btnSave.PerformClick()
+                Assert.DoesNotContain("File Saved", answers.Texts)
+                editor.Close()
+            End Using
+        Finally
+            Process.Start("chattr", "-i " & path).WaitForExit()
+        End Try
+        Assert.Equal(IO.File.ReadAllBytes(WriteWTF("Hello")), IO.File.ReadAllBytes(path))
+    End Sub
+
+    ''' <summary>
     ''' Closing without an edit asks nothing; closing after one asks to save and saves on Yes.
     ''' </summary>
     <Fact>

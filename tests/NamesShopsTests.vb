@@ -108,16 +108,23 @@ Public Class NamesShopsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Viewing a slot leaves its item as it is: one missing from the list shows NOT FOUND, and one
+    ''' whose name an earlier item has too stays that item.
+    ''' </summary>
     <Fact>
     Public Sub UnknownItemShowsNotFound()
-        MakeServer("eng", NamesText, "shop0.txt", "1 0 0 22 0 0 0" & vbCrLf & "7 9 0 0 0 0 0" & vbCrLf)
+        MakeServer("eng", NamesText & "2" & vbCrLf & "0 ""Kris""" & vbCrLf & "end" & vbCrLf, "shop0.txt",
+            "1 0 0 22 0 0 0" & vbCrLf & "7 9 0 0 0 0 0" & vbCrLf & "2 0 0 0 0 0 0" & vbCrLf)
         Using answers As New Dialogs
             Dim editor = Dialogs.OpenFromMenu(Of FenraTo.Shop)(Function(main) main.menuSSHOP)
             editor.csRecord.Value = 2
             Assert.Equal("NOT FOUND", editor.cbItems.Text)
+            editor.csRecord.Value = 3
+            Assert.Equal("Kris", editor.cbItems.Text)
             editor.btnSave.PerformClick()
             editor.Close()
-            Assert.Equal("7 9 0 0 0 0 0 // NOT FOUND", Data("shop0.txt")(1))
+            Assert.Equal({"7 9 0 0 0 0 0 // NOT FOUND", "2 0 0 0 0 0 0 // Kris"}, Data("shop0.txt").Skip(1).Take(2))
         End Using
     End Sub
 

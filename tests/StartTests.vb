@@ -129,6 +129,15 @@ Public Class StartTests
             Assert.Equal("15", editor.txtDS1Max.Text)
             Assert.Equal("13", editor.txtMGBC1Min.Text)
 
+            ' A cleared or non-numeric level box is refused, as a level above the max would be.
+            Dim shown() As String = {editor.txtBC1Max.Text, editor.txtMGBC6Max.Text}
+            editor.txtMGBC6Max.Text = "x" : editor.txtDS1Max.Text = ""
+            Assert.False(editor.ValidateChildren())
+            editor.txtMGBC6Max.Text = shown(1) : editor.txtBC1Max.Text = ""
+            Assert.False(editor.ValidateChildren())
+            Assert.Contains("Value Must Not Be Higher Than Max Level", answers.Texts)
+            editor.txtBC1Max.Text = shown(0)
+
             editor.txtBless.Text = "7654321"
             editor.txtDS1Max.Text = "20"
             editor.btnSave.PerformClick()
@@ -153,11 +162,27 @@ Public Class StartTests
             Dim editor = OpenGameServer(fb)
             Assert.Contains("GameServer is either Packed or Corrupt", answers.Texts)
             Assert.False(editor.btnSave.Enabled)
+            editor.btnReLoad.PerformClick()
             editor.Close()
             editor.Dispose()
         End Using
         RemoveHandler Application.ThreadException, onError
         Assert.Empty(errors)
+    End Sub
+
+    <Fact>
+    Public Sub GameServerPatternIsFoundAtAnyOffset()
+        Dim fb(BloodCastle + &H100) As Byte
+        Dim pattern() As Byte = {&HCD, &H1, &H0, &H0, &H75, &HC, &HC7, &H45, &HF0}
+        pattern.CopyTo(fb, Base + 3)
+        PutInteger(fb, Base + 3 + 9, 1234567)
+        Using answers As New Dialogs
+            Dim editor = OpenGameServer(fb)
+            Assert.Equal("8001B", editor.txtGSVersion.Text)
+            Assert.Equal("1234567", editor.txtBless.Text)
+            editor.Close()
+            editor.Dispose()
+        End Using
     End Sub
 
     <Fact>
