@@ -574,7 +574,8 @@ Public Class ServerQuest
             MsgBox(Me.filename & " Saved")
             hasupdates = False
         End If
-        ' Close raises the Closing handler, which asks again only if the write failed.
+        ' Close raises the Closing handler, which asks again if the write failed or if a field
+        ' validated on closing (Mono validates them all) set the flag once more.
         Me.Close()
     End Sub
 
