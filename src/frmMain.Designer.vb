@@ -20,7 +20,7 @@ Partial Class frmMain
 	'It can be modified using the Windows Form Designer.
 	'Do not modify it using the code editor.
 	Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
-	Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
+	Friend WithEvents menuEDIT As System.Windows.Forms.MenuItem
 	Friend WithEvents Config As System.Windows.Forms.MenuItem
 	Friend WithEvents menuWTF As System.Windows.Forms.MenuItem
 	Friend WithEvents menuWTFServer As System.Windows.Forms.MenuItem
@@ -30,7 +30,7 @@ Partial Class frmMain
 	Friend WithEvents menuWTFSME As System.Windows.Forms.MenuItem
 	Friend WithEvents menuWTFSMT As System.Windows.Forms.MenuItem
 	Friend WithEvents menuWTFSMJ As System.Windows.Forms.MenuItem
-	Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+	Friend WithEvents menuCMAIN As System.Windows.Forms.MenuItem
 	Friend WithEvents menuWTFClient As System.Windows.Forms.MenuItem
 	Friend WithEvents menuWTFSC As System.Windows.Forms.MenuItem
 	Friend WithEvents MenuTXT As System.Windows.Forms.MenuItem
@@ -67,7 +67,7 @@ Partial Class frmMain
 	Friend WithEvents menuCITEM As System.Windows.Forms.MenuItem
 	Friend WithEvents menuCQUEST As System.Windows.Forms.MenuItem
 	Friend WithEvents menuGSEdit As System.Windows.Forms.MenuItem
-	Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+	Friend WithEvents menuCLIENT As System.Windows.Forms.MenuItem
 	Friend WithEvents menuSERVER As System.Windows.Forms.MenuItem
 	Friend WithEvents menuSSHOP As System.Windows.Forms.MenuItem
 	Friend WithEvents menuEVENTBAG As System.Windows.Forms.MenuItem
@@ -75,18 +75,18 @@ Partial Class frmMain
 	Friend WithEvents menuMYGSFCMD As System.Windows.Forms.MenuItem
 	Friend WithEvents menuMYGSFWRP As System.Windows.Forms.MenuItem
 	Friend WithEvents menuABOUT As System.Windows.Forms.MenuItem
-	Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+	Friend WithEvents menuMSB As System.Windows.Forms.MenuItem
 	Friend WithEvents menuMSBMap As System.Windows.Forms.MenuItem
-	Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
-	Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
-	Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
+	Friend WithEvents menuCCREDIT As System.Windows.Forms.MenuItem
+	Friend WithEvents menuCMOBSKILL As System.Windows.Forms.MenuItem
+	Friend WithEvents menuCITEMTYPE As System.Windows.Forms.MenuItem
 	Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
 	Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
-	Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
+	Friend WithEvents menuCITEMOPTION As System.Windows.Forms.MenuItem
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
 		Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmMain))
         Me.MainMenu1 = New System.Windows.Forms.MainMenu
-        Me.MenuItem7 = New System.Windows.Forms.MenuItem
+        Me.menuEDIT = New System.Windows.Forms.MenuItem
         Me.Config = New System.Windows.Forms.MenuItem
         Me.menuWTF = New System.Windows.Forms.MenuItem
         Me.menuWTFServer = New System.Windows.Forms.MenuItem
@@ -131,35 +131,35 @@ Partial Class frmMain
         Me.menuCFILTERNAME = New System.Windows.Forms.MenuItem
         Me.menuCITEM = New System.Windows.Forms.MenuItem
         Me.menuCQUEST = New System.Windows.Forms.MenuItem
-        Me.MenuItem4 = New System.Windows.Forms.MenuItem
-        Me.MenuItem5 = New System.Windows.Forms.MenuItem
-        Me.MenuItem6 = New System.Windows.Forms.MenuItem
+        Me.menuCCREDIT = New System.Windows.Forms.MenuItem
+        Me.menuCMOBSKILL = New System.Windows.Forms.MenuItem
+        Me.menuCITEMTYPE = New System.Windows.Forms.MenuItem
         Me.menuSERVER = New System.Windows.Forms.MenuItem
         Me.menuSSHOP = New System.Windows.Forms.MenuItem
         Me.menuEVENTBAG = New System.Windows.Forms.MenuItem
-        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.menuMSB = New System.Windows.Forms.MenuItem
         Me.menuMSBMap = New System.Windows.Forms.MenuItem
         Me.menuMYGSFUN = New System.Windows.Forms.MenuItem
         Me.menuMYGSFCMD = New System.Windows.Forms.MenuItem
         Me.menuMYGSFWRP = New System.Windows.Forms.MenuItem
         Me.menuGSEdit = New System.Windows.Forms.MenuItem
-        Me.MenuItem2 = New System.Windows.Forms.MenuItem
-        Me.MenuItem3 = New System.Windows.Forms.MenuItem
+        Me.menuCLIENT = New System.Windows.Forms.MenuItem
+        Me.menuCMAIN = New System.Windows.Forms.MenuItem
         Me.menuABOUT = New System.Windows.Forms.MenuItem
         Me.PictureBox1 = New System.Windows.Forms.PictureBox
         Me.RichTextBox1 = New System.Windows.Forms.RichTextBox
-        Me.MenuItem8 = New System.Windows.Forms.MenuItem
+        Me.menuCITEMOPTION = New System.Windows.Forms.MenuItem
         Me.SuspendLayout()
         '
         'MainMenu1
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem7, Me.menuWTF, Me.MenuTXT, Me.menuBMD, Me.menuSERVER, Me.MenuItem2, Me.menuABOUT})
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuEDIT, Me.menuWTF, Me.MenuTXT, Me.menuBMD, Me.menuSERVER, Me.menuCLIENT, Me.menuABOUT})
         '
-        'MenuItem7
+        'menuEDIT
         '
-        Me.MenuItem7.Index = 0
-        Me.MenuItem7.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Config})
-        Me.MenuItem7.Text = "Edit"
+        Me.menuEDIT.Index = 0
+        Me.menuEDIT.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.Config})
+        Me.menuEDIT.Text = "Edit"
         '
         'Config
         '
@@ -337,7 +337,7 @@ Partial Class frmMain
         'menuBMD
         '
         Me.menuBMD.Index = 3
-        Me.menuBMD.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuBTEXT, Me.menuBSLIDE, Me.MenuCSkill, Me.menuCGATE, Me.menuMOVER, Me.menuCDIALOG, Me.menuCFILTER, Me.menuCFILTERNAME, Me.menuCITEM, Me.menuCQUEST, Me.MenuItem4, Me.MenuItem5, Me.MenuItem6, Me.MenuItem8})
+        Me.menuBMD.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuBTEXT, Me.menuBSLIDE, Me.MenuCSkill, Me.menuCGATE, Me.menuMOVER, Me.menuCDIALOG, Me.menuCFILTER, Me.menuCFILTERNAME, Me.menuCITEM, Me.menuCQUEST, Me.menuCCREDIT, Me.menuCMOBSKILL, Me.menuCITEMTYPE, Me.menuCITEMOPTION})
         Me.menuBMD.Text = "BMD"
         '
         'menuBTEXT
@@ -390,25 +390,25 @@ Partial Class frmMain
         Me.menuCQUEST.Index = 9
         Me.menuCQUEST.Text = "Quest"
         '
-        'MenuItem4
+        'menuCCREDIT
         '
-        Me.MenuItem4.Index = 10
-        Me.MenuItem4.Text = "Credit"
+        Me.menuCCREDIT.Index = 10
+        Me.menuCCREDIT.Text = "Credit"
         '
-        'MenuItem5
+        'menuCMOBSKILL
         '
-        Me.MenuItem5.Index = 11
-        Me.MenuItem5.Text = "MonsterSkill"
+        Me.menuCMOBSKILL.Index = 11
+        Me.menuCMOBSKILL.Text = "MonsterSkill"
         '
-        'MenuItem6
+        'menuCITEMTYPE
         '
-        Me.MenuItem6.Index = 12
-        Me.MenuItem6.Text = "ItemSetType"
+        Me.menuCITEMTYPE.Index = 12
+        Me.menuCITEMTYPE.Text = "ItemSetType"
         '
         'menuSERVER
         '
         Me.menuSERVER.Index = 4
-        Me.menuSERVER.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuSSHOP, Me.menuEVENTBAG, Me.MenuItem1, Me.menuMYGSFUN, Me.menuGSEdit})
+        Me.menuSERVER.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuSSHOP, Me.menuEVENTBAG, Me.menuMSB, Me.menuMYGSFUN, Me.menuGSEdit})
         Me.menuSERVER.Text = "Server"
         '
         'menuSSHOP
@@ -421,11 +421,11 @@ Partial Class frmMain
         Me.menuEVENTBAG.Index = 1
         Me.menuEVENTBAG.Text = "EventItemBags"
         '
-        'MenuItem1
+        'menuMSB
         '
-        Me.MenuItem1.Index = 2
-        Me.MenuItem1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuMSBMap})
-        Me.MenuItem1.Text = "Monster Spawns"
+        Me.menuMSB.Index = 2
+        Me.menuMSB.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuMSBMap})
+        Me.menuMSB.Text = "Monster Spawns"
         '
         'menuMSBMap
         '
@@ -453,16 +453,16 @@ Partial Class frmMain
         Me.menuGSEdit.Index = 4
         Me.menuGSEdit.Text = "GameServer"
         '
-        'MenuItem2
+        'menuCLIENT
         '
-        Me.MenuItem2.Index = 5
-        Me.MenuItem2.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem3})
-        Me.MenuItem2.Text = "Client"
+        Me.menuCLIENT.Index = 5
+        Me.menuCLIENT.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuCMAIN})
+        Me.menuCLIENT.Text = "Client"
         '
-        'MenuItem3
+        'menuCMAIN
         '
-        Me.MenuItem3.Index = 0
-        Me.MenuItem3.Text = "Main"
+        Me.menuCMAIN.Index = 0
+        Me.menuCMAIN.Text = "Main"
         '
         'menuABOUT
         '
@@ -493,10 +493,10 @@ Partial Class frmMain
             "LL Editing" & Global.Microsoft.VisualBasic.ChrW(10) & Global.Microsoft.VisualBasic.ChrW(10) & "Latest Version - " & Global.Microsoft.VisualBasic.ChrW(10) & "    http://edit" & _
             "or-downloads.example"
         '
-        'MenuItem8
+        'menuCITEMOPTION
         '
-        Me.MenuItem8.Index = 13
-        Me.MenuItem8.Text = "ItemSetOption"
+        Me.menuCITEMOPTION.Index = 13
+        Me.menuCITEMOPTION.Text = "ItemSetOption"
         '
         'frmMain
         '

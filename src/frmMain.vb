@@ -252,17 +252,17 @@ Public Class frmMain
 	End Sub
 	
 	Private Sub menuBSLIDE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuBSLIDE.Click
-		Dim Slinden As String = "Slide.bmd"
-		If ClientTestVersion = 1 Then Slinden = "Slidetest.bmd"
+		Dim Sliden As String = "Slide.bmd"
+		If ClientTestVersion = 1 Then Sliden = "Slidetest.bmd"
 		
-		Dim Slibmd As New ClientSlide
+		Dim Slidebmd As New ClientSlide
 		
 		
-		Slibmd.filename = Slinden
+		Slidebmd.filename = Sliden
 		
-		Slibmd.filepath = ClientPath & "\" & CDATA & "\" & CLOCAL & "\"
+		Slidebmd.filepath = ClientPath & "\" & CDATA & "\" & CLOCAL & "\"
 		
-		Slibmd.Show()
+		Slidebmd.Show()
 	End Sub
 	
 	Private Sub MenuCSkill_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuCSkill.Click
@@ -463,7 +463,6 @@ Public Class frmMain
 	''' The spawn editor is given only the folder.
 	''' </summary>
 	Private Sub menuMSBMap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuMSBMap.Click
-		Dim MSBn As String = "monstersetbase.txt"
 		Dim MSBTxt As New ServerMSB
 		
 		MSBTxt.filepath = ServerPath & "\" & SDATA & "\"
@@ -471,7 +470,7 @@ Public Class frmMain
 		MSBTxt.Show()
 	End Sub
 	
-	Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
+	Private Sub menuCMAIN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuCMAIN.Click
 		Dim ClientSerialForm As New ClientSerial
 		ClientSerialForm.Show()
 	End Sub
@@ -563,7 +562,7 @@ Public Class frmMain
 	End Sub
 	
 	
-	Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
+	Private Sub menuCCREDIT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuCCREDIT.Click
 		Dim Creditn As String = "Credit.bmd"
 		If ClientTestVersion = 1 Then Creditn = "Credittest.bmd"
 		
@@ -576,7 +575,7 @@ Public Class frmMain
 		Creditbmd.Show()
 	End Sub
 	
-	Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
+	Private Sub menuCMOBSKILL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuCMOBSKILL.Click
 		Dim MobSkilln As String = "MonsterSkill.bmd"
 		If ClientTestVersion = 1 Then MobSkilln = "MonsterSkilltest.bmd"
 		
@@ -589,7 +588,7 @@ Public Class frmMain
 		MobSkillbmd.Show()
 	End Sub
 	
-	Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
+	Private Sub menuCITEMTYPE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuCITEMTYPE.Click
 		Dim ItemSTn As String = "ItemSetType.bmd"
 		If ClientTestVersion = 1 Then ItemSTn = "ItemSetTypetest.bmd"
 		
@@ -602,7 +601,7 @@ Public Class frmMain
 		ItemSTbmd.Show()
 	End Sub
 	
-	Private Sub MenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
+	Private Sub menuCITEMOPTION_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuCITEMOPTION.Click
 		Dim ItemSOn As String = "ItemSetOption.bmd"
 		If ClientTestVersion = 1 Then ItemSOn = "ItemSetOptiontest.bmd"
 		

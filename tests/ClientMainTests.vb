@@ -28,7 +28,7 @@ Public Class ClientMainTests
                 Next
                 dlg.btnOK.PerformClick()
             End Sub
-        Dim editor = Dialogs.OpenFromMenu(Of FenraTo.ClientSerial)(Function(main) main.MenuItem3)
+        Dim editor = Dialogs.OpenFromMenu(Of FenraTo.ClientSerial)(Function(main) main.menuCMAIN)
         Assert.Equal("FenraTo - Client(Main)", editor.Text)
         editor.btnLoad.PerformClick()
         Return editor

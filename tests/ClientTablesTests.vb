@@ -72,13 +72,13 @@ Public Class ClientTablesTests
 
     <Theory>
     <InlineData("menuBTEXT", "Data/Local/Text.bmd", 300, 0, 0, "Name", "Second", "Edited")>
-    <InlineData("MenuItem4", "Data/Local/Credit.bmd", 33, 0, 1, "Text", "Line two", "Edited")>
+    <InlineData("menuCCREDIT", "Data/Local/Credit.bmd", 33, 0, 1, "Text", "Line two", "Edited")>
     <InlineData("menuCGATE", "Data/Gate.bmd", 9, 0, 1, "MapNum", "7", "9")>
     <InlineData("menuMOVER", "Data/Local/Movereqtest.bmd", 80, 0, 36, "Cname", "Lorencia", "Devias")>
     <InlineData("menuCFILTER", "Data/Local/Filter.bmd", 20, 4, 0, "Name", "badword", "worse")>
     <InlineData("menuCFILTERNAME", "Data/Local/FilterNametest.bmd", 20, 4, 0, "Name", "badname", "worse")>
-    <InlineData("MenuItem5", "Data/Local/MonsterSkill.bmd", 28, 0, 4, "ASkill", "5", "6")>
-    <InlineData("MenuItem6", "Data/Local/ItemSetType.bmd", 4, 4, 0, "Flag", "3", "4")>
+    <InlineData("menuCMOBSKILL", "Data/Local/MonsterSkill.bmd", 28, 0, 4, "ASkill", "5", "6")>
+    <InlineData("menuCITEMTYPE", "Data/Local/ItemSetType.bmd", 4, 4, 0, "Flag", "3", "4")>
     Public Sub EditorShowsAndSavesAnEdit(ByVal menu As String, ByVal file As String, ByVal recordsize As Integer, ByVal trailer As Integer, ByVal offset As Integer, ByVal field As String, ByVal value As String, ByVal edited As String)
         Dim path As String = ClientFile(file, Table(recordsize, trailer, offset, value))
         SavesAnEdit(menu, 2, 1, field, value, edited)
@@ -112,7 +112,7 @@ Public Class ClientTablesTests
     <Fact>
     Public Sub MonsterSkillTrailerIsNoRecord()
         ClientFile("Data/Local/MonsterSkill.bmd", Table(28, 4, 4, "5"))
-        SavesAnEdit("MenuItem5", 2, 1, "ASkill", "5", "6")
+        SavesAnEdit("menuCMOBSKILL", 2, 1, "ASkill", "5", "6")
     End Sub
 
     <Fact>
@@ -239,13 +239,13 @@ Public Class ClientTablesTests
         ClientFile("Data/Local/ItemSetOption.bmd", Table(76, 4, 0, "Set B"))
         Dim out As String = Dialogs.TempFolder() & "/option.txt"
         Using answers As New Dialogs
-            Dim editor = Dialogs.OpenFromMenu(Of FenraTo.ClientItemOption)(Function(main) main.MenuItem8)
+            Dim editor = Dialogs.OpenFromMenu(Of FenraTo.ClientItemOption)(Function(main) main.menuCITEMOPTION)
             Assert.Equal("Set B", Cell(editor, 1, "name").TrimEnd())
             Edit(editor, 1, "name", "Renamed")
             editor.btnSave.PerformClick()
             editor.Close()
 
-            editor = Dialogs.OpenFromMenu(Of FenraTo.ClientItemOption)(Function(main) main.MenuItem8)
+            editor = Dialogs.OpenFromMenu(Of FenraTo.ClientItemOption)(Function(main) main.menuCITEMOPTION)
             Edit(editor, 1, "bytea", "5")
             Choose(answers, out)
             editor.Button1.PerformClick()
