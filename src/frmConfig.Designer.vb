@@ -14,12 +14,12 @@ Partial Class frmConfig
     ' Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
     Friend WithEvents Label1 As System.Windows.Forms.Label
-	Friend WithEvents Button1 As System.Windows.Forms.Button
+	Friend WithEvents btnServerPath As System.Windows.Forms.Button
 	Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
-	Friend WithEvents Button2 As System.Windows.Forms.Button
+	Friend WithEvents btnClientPath As System.Windows.Forms.Button
     Friend WithEvents Label2 As System.Windows.Forms.Label
-	Friend WithEvents Button3 As System.Windows.Forms.Button
-	Friend WithEvents Button4 As System.Windows.Forms.Button
+	Friend WithEvents btnOK As System.Windows.Forms.Button
+	Friend WithEvents btnCancel As System.Windows.Forms.Button
     Private WithEvents ConfigServerPath As System.Windows.Forms.TextBox
     Private WithEvents ConfigClientPath As System.Windows.Forms.TextBox
 	Friend WithEvents FolderBrowserDialog2 As System.Windows.Forms.FolderBrowserDialog
@@ -34,13 +34,13 @@ Partial Class frmConfig
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmConfig))
         Me.ConfigServerPath = New System.Windows.Forms.TextBox()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.btnServerPath = New System.Windows.Forms.Button()
         Me.FolderBrowserDialog1 = New System.Windows.Forms.FolderBrowserDialog()
-        Me.Button2 = New System.Windows.Forms.Button()
+        Me.btnClientPath = New System.Windows.Forms.Button()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.ConfigClientPath = New System.Windows.Forms.TextBox()
-        Me.Button3 = New System.Windows.Forms.Button()
-        Me.Button4 = New System.Windows.Forms.Button()
+        Me.btnOK = New System.Windows.Forms.Button()
+        Me.btnCancel = New System.Windows.Forms.Button()
         Me.FolderBrowserDialog2 = New System.Windows.Forms.FolderBrowserDialog()
         Me.cbLang = New System.Windows.Forms.ComboBox()
         Me.Label3 = New System.Windows.Forms.Label()
@@ -63,25 +63,25 @@ Partial Class frmConfig
         Me.Label1.TabIndex = 1
         Me.Label1.Text = "Server Path"
         '
-        'Button1
+        'btnServerPath
         '
-        Me.Button1.Location = New System.Drawing.Point(272, 32)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(80, 24)
-        Me.Button1.TabIndex = 2
-        Me.Button1.Text = "Select"
+        Me.btnServerPath.Location = New System.Drawing.Point(272, 32)
+        Me.btnServerPath.Name = "btnServerPath"
+        Me.btnServerPath.Size = New System.Drawing.Size(80, 24)
+        Me.btnServerPath.TabIndex = 2
+        Me.btnServerPath.Text = "Select"
         '
         'FolderBrowserDialog1
         '
         Me.FolderBrowserDialog1.ShowNewFolderButton = False
         '
-        'Button2
+        'btnClientPath
         '
-        Me.Button2.Location = New System.Drawing.Point(272, 80)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(80, 24)
-        Me.Button2.TabIndex = 5
-        Me.Button2.Text = "Select"
+        Me.btnClientPath.Location = New System.Drawing.Point(272, 80)
+        Me.btnClientPath.Name = "btnClientPath"
+        Me.btnClientPath.Size = New System.Drawing.Size(80, 24)
+        Me.btnClientPath.TabIndex = 5
+        Me.btnClientPath.Text = "Select"
         '
         'Label2
         '
@@ -99,21 +99,21 @@ Partial Class frmConfig
         Me.ConfigClientPath.TabIndex = 3
         Me.ConfigClientPath.Text = ""
         '
-        'Button3
+        'btnOK
         '
-        Me.Button3.Location = New System.Drawing.Point(208, 168)
-        Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(64, 32)
-        Me.Button3.TabIndex = 6
-        Me.Button3.Text = "OK"
+        Me.btnOK.Location = New System.Drawing.Point(208, 168)
+        Me.btnOK.Name = "btnOK"
+        Me.btnOK.Size = New System.Drawing.Size(64, 32)
+        Me.btnOK.TabIndex = 6
+        Me.btnOK.Text = "OK"
         '
-        'Button4
+        'btnCancel
         '
-        Me.Button4.Location = New System.Drawing.Point(120, 168)
-        Me.Button4.Name = "Button4"
-        Me.Button4.Size = New System.Drawing.Size(64, 32)
-        Me.Button4.TabIndex = 7
-        Me.Button4.Text = "Cancel"
+        Me.btnCancel.Location = New System.Drawing.Point(120, 168)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(64, 32)
+        Me.btnCancel.TabIndex = 7
+        Me.btnCancel.Text = "Cancel"
         '
         'cbLang
         '
@@ -146,12 +146,12 @@ Partial Class frmConfig
         Me.Controls.Add(Me.clienttest)
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.cbLang)
-        Me.Controls.Add(Me.Button4)
-        Me.Controls.Add(Me.Button3)
-        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.btnCancel)
+        Me.Controls.Add(Me.btnOK)
+        Me.Controls.Add(Me.btnClientPath)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.ConfigClientPath)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btnServerPath)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.ConfigServerPath)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle

@@ -28,19 +28,19 @@ Public Class frmConfig
 
     End Sub
 
-	Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+	Private Sub btnServerPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnServerPath.Click
 		Dim g As DialogResult
 		g = FolderBrowserDialog1.ShowDialog()
 		If g = DialogResult.OK Then ConfigServerPath.Text = FolderBrowserDialog1.SelectedPath
 	End Sub
 
-	Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+	Private Sub btnClientPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClientPath.Click
 		Dim h As DialogResult
         h = FolderBrowserDialog2.ShowDialog()
 		If h = DialogResult.OK Then ConfigClientPath.Text = FolderBrowserDialog2.SelectedPath
 	End Sub
 
-	Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+	Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         'Update Globals
         ServerPath = ConfigServerPath.Text
         ClientPath = ConfigClientPath.Text
@@ -53,7 +53,7 @@ Public Class frmConfig
         Me.Close()
     End Sub
 
-	Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+	Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         ' Rereads the stored settings, so a toggled test-version box is undone in memory too.
         Call CheckBaseReg()
         ' Destroy dialog

@@ -59,7 +59,7 @@ Public Class StartTests
                             f.Controls.Find("ConfigServerPath", True)(0).Text = "/tmp/server1"
                             f.Controls.Find("ConfigClientPath", True)(0).Text = "/tmp/client1"
                             CType(f, FenraTo.frmConfig).cbLang.Text = "Eng"
-                            CType(f, FenraTo.frmConfig).Button3.PerformClick()
+                            CType(f, FenraTo.frmConfig).btnOK.PerformClick()
                         End Sub
                     Dialogs.OpenFromMenu(Of FenraTo.frmConfig)(Function(main) main.Config)
                 End Using
@@ -76,7 +76,7 @@ Public Class StartTests
                         Sub(f)
                             f.Controls.Find("ConfigServerPath", True)(0).Text = "/tmp/server2"
                             CType(f, FenraTo.frmConfig).cbLang.Text = "Jap"
-                            CType(f, FenraTo.frmConfig).Button4.PerformClick()
+                            CType(f, FenraTo.frmConfig).btnCancel.PerformClick()
                         End Sub
                     Dialogs.OpenFromMenu(Of FenraTo.frmConfig)(Function(main) main.Config)
                 End Using
