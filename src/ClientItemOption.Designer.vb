@@ -20,16 +20,16 @@ Partial Class ClientItemOption
     'Do not modify it using the code editor.
     Friend WithEvents DataGrid1 As System.Windows.Forms.DataGrid
     Friend WithEvents btnSave As System.Windows.Forms.Button
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnExport As System.Windows.Forms.Button
     Friend WithEvents ExportSave As System.Windows.Forms.SaveFileDialog
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents btnOpenAlternate As System.Windows.Forms.Button
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(ClientItemOption))
         Me.DataGrid1 = New System.Windows.Forms.DataGrid
         Me.btnSave = New System.Windows.Forms.Button
-        Me.Button1 = New System.Windows.Forms.Button
+        Me.btnExport = New System.Windows.Forms.Button
         Me.ExportSave = New System.Windows.Forms.SaveFileDialog
-        Me.Button2 = New System.Windows.Forms.Button
+        Me.btnOpenAlternate = New System.Windows.Forms.Button
         CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -53,14 +53,14 @@ Partial Class ClientItemOption
         Me.btnSave.TabIndex = 1
         Me.btnSave.Text = "Save"
         '
-        'Button1
+        'btnExport
         '
-        Me.Button1.Anchor = System.Windows.Forms.AnchorStyles.Bottom
-        Me.Button1.Location = New System.Drawing.Point(8, 232)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(80, 24)
-        Me.Button1.TabIndex = 5
-        Me.Button1.Text = "Export"
+        Me.btnExport.Anchor = System.Windows.Forms.AnchorStyles.Bottom
+        Me.btnExport.Location = New System.Drawing.Point(8, 232)
+        Me.btnExport.Name = "btnExport"
+        Me.btnExport.Size = New System.Drawing.Size(80, 24)
+        Me.btnExport.TabIndex = 5
+        Me.btnExport.Text = "Export"
         '
         'ExportSave
         '
@@ -68,24 +68,24 @@ Partial Class ClientItemOption
         Me.ExportSave.Filter = "Text Files |*.txt"
         Me.ExportSave.Title = "Export To"
         '
-        'Button2
+        'btnOpenAlternate
         '
-        Me.Button2.Anchor = System.Windows.Forms.AnchorStyles.Bottom
-        Me.Button2.Location = New System.Drawing.Point(256, 232)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(96, 24)
-        Me.Button2.TabIndex = 6
-        Me.Button2.Text = "Open Alternate"
+        Me.btnOpenAlternate.Anchor = System.Windows.Forms.AnchorStyles.Bottom
+        Me.btnOpenAlternate.Location = New System.Drawing.Point(256, 232)
+        Me.btnOpenAlternate.Name = "btnOpenAlternate"
+        Me.btnOpenAlternate.Size = New System.Drawing.Size(96, 24)
+        Me.btnOpenAlternate.TabIndex = 6
+        Me.btnOpenAlternate.Text = "Open Alternate"
         '
         'ClientItemOption
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.AutoScroll = True
         Me.ClientSize = New System.Drawing.Size(360, 266)
-        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.btnOpenAlternate)
         Me.Controls.Add(Me.btnSave)
         Me.Controls.Add(Me.DataGrid1)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btnExport)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "ClientItemOption"
         Me.Text = " - "

@@ -14,15 +14,15 @@ Public Class ClientItemOption
         'Add any initialization after the InitializeComponent() call
     End Sub
 
-    Private m_Ctextfile As System.ComponentModel.IBindingList
+    Private m_Citemoptionfile As System.ComponentModel.IBindingList
     ''' <summary>
-    ''' Load reads both fields, so the creator sets them before Show, as Button2_Click does.
+    ''' Load reads both fields, so the creator sets them before Show, as btnOpenAlternate_Click does.
     ''' </summary>
     Friend filename As String 'These need to be set when the form is created
     Friend p() As Globals.CIOption
     Friend filepath As String
     Private afterCurrentCellChanged As Boolean
-    Private Sub ServerCIOption_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ClientItemOption_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim c As DataGridTextBoxColumn
 
         ' The previous cursor is restored once loading finishes.
@@ -47,14 +47,14 @@ Public Class ClientItemOption
             Return
         End If
         ' The grid edits these row wrappers, not p. Changes reach p only through DataUnload.
-        m_Ctextfile = New CIOptionFileGridData
+        m_Citemoptionfile = New CIOptionFileGridData
 
         Dim i As Integer = 0
         For i = 0 To UBound(p)
-            m_Ctextfile.Add(New CIOptionFileRow(p(i)))
+            m_Citemoptionfile.Add(New CIOptionFileRow(p(i)))
         Next
 
-        DataGrid1.DataSource = m_Ctextfile
+        DataGrid1.DataSource = m_Citemoptionfile
 
         Dim myDataGridTableStyle As New DataGridTableStyle
         ' DataGrid applies this style only when MappingName equals the bound list's type name. If
@@ -343,17 +343,17 @@ Public Class ClientItemOption
 
         Cursor.Current = LastCursor
     End Sub
-    Private Sub ServerCIOption_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub ClientItemOption_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' Dock Top already sets the width. The 75 pixels leave room for the title bar, the borders
         ' and the bottom-anchored button row.
         DataGrid1.Height = Me.Height - 75
     End Sub
 
-    Private Sub ServerCIOption_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub ClientItemOption_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If p Is Nothing Then Return
         ' HasUpdates is reached by late binding (Option Strict Off). The grid's data source must
         ' expose it, or this throws at run time.
-        If CType(DataGrid1.DataSource.HasUpdates, Boolean) = True Then
+        If DataGrid1.DataSource.HasUpdates = True Then
             Dim LastCursor As Object = Cursor.Current
             Cursor.Current = Cursors.WaitCursor
             ' Edits are copied into p before the prompt. Declining leaves them only in memory, and
@@ -380,12 +380,12 @@ Public Class ClientItemOption
     ''' indexes p by the list position, so the list must not hold more rows than p.
     ''' </summary>
     Private Sub DataUnload()
-        Dim Count As Integer = m_Ctextfile.Count
+        Dim Count As Integer = m_Citemoptionfile.Count
         Dim i As Integer = 0
 
         For i = 0 To Count - 1
-            p(i).ID = m_Ctextfile(i).ID
-            p(i).name = m_Ctextfile(i).Name
+            p(i).ID = m_Citemoptionfile(i).ID
+            p(i).name = m_Citemoptionfile(i).Name
         Next
 
     End Sub
@@ -409,7 +409,7 @@ Public Class ClientItemOption
     End Sub
 
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub btnExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExport.Click
         If DataGrid1.DataSource.HasUpdates Then
             DataUnload()
         End If
@@ -482,7 +482,7 @@ Public Class ClientItemOption
     ''' This opens a separate editor window with its own data. Two windows saving the same file
     ''' overwrite each other, and the last save wins.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub btnOpenAlternate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenAlternate.Click
         Dim File As Globals.FileData
         File = CommonFunctions.ChooseFile(filepath, "ItemOption BMD File (*.bmd) | *.bmd", "bmd")
         ' A Nothing path means the user cancelled the chooser.

@@ -17,9 +17,9 @@
     Friend WithEvents DataGrid1 As System.Windows.Forms.DataGrid
     Friend WithEvents btnSave As System.Windows.Forms.Button
     Friend WithEvents txtCRC As System.Windows.Forms.TextBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnExport As System.Windows.Forms.Button
     Friend WithEvents ExportSave As System.Windows.Forms.SaveFileDialog
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents btnOpenAlternate As System.Windows.Forms.Button
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -29,9 +29,9 @@
         Me.DataGrid1 = New System.Windows.Forms.DataGrid
         Me.btnSave = New System.Windows.Forms.Button
         Me.txtCRC = New System.Windows.Forms.TextBox
-        Me.Button1 = New System.Windows.Forms.Button
+        Me.btnExport = New System.Windows.Forms.Button
         Me.ExportSave = New System.Windows.Forms.SaveFileDialog
-        Me.Button2 = New System.Windows.Forms.Button
+        Me.btnOpenAlternate = New System.Windows.Forms.Button
         CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -65,14 +65,14 @@
         Me.txtCRC.TabIndex = 2
         Me.txtCRC.Text = "txtCRC"
         '
-        'Button1
+        'btnExport
         '
-        Me.Button1.Anchor = System.Windows.Forms.AnchorStyles.Bottom
-        Me.Button1.Location = New System.Drawing.Point(8, 260)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(80, 24)
-        Me.Button1.TabIndex = 3
-        Me.Button1.Text = "Export"
+        Me.btnExport.Anchor = System.Windows.Forms.AnchorStyles.Bottom
+        Me.btnExport.Location = New System.Drawing.Point(8, 260)
+        Me.btnExport.Name = "btnExport"
+        Me.btnExport.Size = New System.Drawing.Size(80, 24)
+        Me.btnExport.TabIndex = 3
+        Me.btnExport.Text = "Export"
         '
         'ExportSave
         '
@@ -80,22 +80,22 @@
         Me.ExportSave.Filter = "Text Files |*.txt"
         Me.ExportSave.Title = "Export To"
         '
-        'Button2
+        'btnOpenAlternate
         '
-        Me.Button2.Anchor = System.Windows.Forms.AnchorStyles.Bottom
-        Me.Button2.Location = New System.Drawing.Point(216, 260)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(96, 24)
-        Me.Button2.TabIndex = 4
-        Me.Button2.Text = "Open Alternate"
+        Me.btnOpenAlternate.Anchor = System.Windows.Forms.AnchorStyles.Bottom
+        Me.btnOpenAlternate.Location = New System.Drawing.Point(216, 260)
+        Me.btnOpenAlternate.Name = "btnOpenAlternate"
+        Me.btnOpenAlternate.Size = New System.Drawing.Size(96, 24)
+        Me.btnOpenAlternate.TabIndex = 4
+        Me.btnOpenAlternate.Text = "Open Alternate"
         '
         'ClientSkill
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.AutoScroll = True
         Me.ClientSize = New System.Drawing.Size(400, 294)
-        Me.Controls.Add(Me.Button2)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btnOpenAlternate)
+        Me.Controls.Add(Me.btnExport)
         Me.Controls.Add(Me.txtCRC)
         Me.Controls.Add(Me.btnSave)
         Me.Controls.Add(Me.DataGrid1)

@@ -27,7 +27,7 @@ Public Class ClientSkill
     Dim reclen As Integer = 52
 
 #Region "Event Handlers"
-    Private Sub ServerCSkill_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ClientSkill_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim temp As Object
         temp = System.Windows.Forms.Cursor.Current
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
@@ -53,9 +53,9 @@ Public Class ClientSkill
         Dim id() As Byte = BMDFuntions.DecryptSBMD(d, reclen, 0, fsjmp)
         ' ReDim Preserve builds a new, shorter array, so d keeps its length. The checksum shown
         ' below covers the file without its last 4 bytes.
-        Dim lol As Byte() = d : ReDim Preserve lol(UBound(lol) - 4)
-        Dim nw As New FenraTo.ValrerelCRC
-        txtCRC.Text = nw.GetECRC(filepath, filename, lol)
+        Dim crcdata As Byte() = d : ReDim Preserve crcdata(UBound(crcdata) - 4)
+        Dim crc As New FenraTo.ValrerelCRC
+        txtCRC.Text = crc.GetECRC(filepath, filename, crcdata)
 
         k = BMDFuntions.ParseSkillBMD(id)
         ' A failed parse closes the form during Load. The Closing handler then sees k Is Nothing
@@ -410,7 +410,7 @@ Public Class ClientSkill
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub btnExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExport.Click
         ' Export reads from k, so pending grid edits are copied in first.
         If DataGrid1.DataSource.HasUpdates Then DataUnload()
         ' One output line per record, with fields in the same order as DataUnload.
@@ -458,7 +458,7 @@ Public Class ClientSkill
         End If
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub btnOpenAlternate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenAlternate.Click
         Dim filedata As Globals.FileData
         filedata = ChooseFile(filepath, "Skill BMD File (*.bmd) | *.bmd", "bmd")
         ' A Nothing path is treated as no file chosen.

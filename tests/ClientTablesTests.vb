@@ -206,7 +206,7 @@ Public Class ClientTablesTests
             Dim editor = Dialogs.OpenFromMenu(Of FenraTo.ClientSkill)(Function(main) main.MenuCSkill)
             Edit(editor, 1, "Level", "20")
             Choose(answers, out)
-            editor.Button1.PerformClick()
+            editor.btnExport.PerformClick()
             editor.Close()
             ' An export is no save: closing still asks to save the edit.
             Assert.Contains(answers.Texts, Function(t) t.Contains("Save Changes?"))
@@ -225,7 +225,7 @@ Public Class ClientTablesTests
         Using answers As New Dialogs
             Dim editor = Dialogs.OpenFromMenu(Of FenraTo.ClientSkill)(Function(main) main.MenuCSkill)
             Choose(answers, other)
-            editor.Button2.PerformClick()
+            editor.btnOpenAlternate.PerformClick()
             Dim alternate = Application.OpenForms.OfType(Of FenraTo.ClientSkill)().Last()
             Assert.Equal("FenraTo - Other.bmd", alternate.Text)
             Assert.Equal("Ice", Cell(alternate, 1, "Name"))
@@ -248,7 +248,7 @@ Public Class ClientTablesTests
             editor = Dialogs.OpenFromMenu(Of FenraTo.ClientItemOption)(Function(main) main.menuCITEMOPTION)
             Edit(editor, 1, "bytea", "5")
             Choose(answers, out)
-            editor.Button1.PerformClick()
+            editor.btnExport.PerformClick()
             editor.Close()
             ' An export is no save: closing still asks to save the edit.
             Assert.Contains(answers.Texts, Function(t) t.Contains("Save Changes?"))
