@@ -6,19 +6,19 @@ Option Strict Off
 ''' </summary>
 Public Class ClientCredit
     Friend filename As String, filepath As String
-    Friend k() As CCredit
+    Friend records() As CCredit
     Dim m_Ccreditfile As New CCreditFileGridData
 
     Private Sub ClientCredit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = Appname & " - " & filename
-        k = BMDFuntions.ParseCreditBMD(ReadTable(filepath & filename, 33))
-        ' A failed parse closes the form during Load; Closing then sees k Is Nothing.
-        If k Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
-        m_Ccreditfile.Bind(DataGrid1, k, "ID", "Indent", "Text")
+        records = BMDFuntions.ParseCreditBMD(ReadTable(filepath & filename, 33))
+        ' A failed parse closes the form during Load; Closing then sees records Is Nothing.
+        If records Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
+        m_Ccreditfile.Bind(DataGrid1, records, "ID", "Indent", "Text")
     End Sub
 
     Private Sub ClientCredit_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If k IsNot Nothing AndAlso m_Ccreditfile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
+        If records IsNot Nothing AndAlso m_Ccreditfile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click

@@ -7,15 +7,15 @@ Option Strict Off
 ''' </summary>
 Public Class ClientDialog
     Friend filename As String, filepath As String
-    Friend k() As CDialog
+    Friend records() As CDialog
     Dim m_Cdialogfile As New CDialogFileGridData
 
     Private Sub ClientDialog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = Appname & " - " & filename
-        k = BMDFuntions.ParseDialogBMD(ReadTable(filepath & filename, 1024))
-        ' A failed parse closes the form during Load; Closing then sees k Is Nothing.
-        If k Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
-        m_Cdialogfile.Bind(DataGrid1, k, "ID", "Message", "Subevents", "Event1", "Event2", "Event3",
+        records = BMDFuntions.ParseDialogBMD(ReadTable(filepath & filename, 1024))
+        ' A failed parse closes the form during Load; Closing then sees records Is Nothing.
+        If records Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
+        m_Cdialogfile.Bind(DataGrid1, records, "ID", "Message", "Subevents", "Event1", "Event2", "Event3",
             "Event4", "Event5", "Event6", "Event7", "Event8", "Event9", "Event10", "Cond1", "Cond2",
             "Cond3", "Cond4", "Cond5", "Cond6", "Cond7", "Cond8", "Cond9", "Cond10", "subtext1",
             "subtext2", "subtext3", "subtext4", "subtext5", "subtext6", "subtext7", "subtext8",
@@ -23,7 +23,7 @@ Public Class ClientDialog
     End Sub
 
     Private Sub ClientDialog_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If k IsNot Nothing AndAlso m_Cdialogfile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
+        If records IsNot Nothing AndAlso m_Cdialogfile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click

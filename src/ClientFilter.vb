@@ -6,19 +6,19 @@ Option Strict Off
 ''' </summary>
 Public Class ClientFilter
     Friend filename As String, filepath As String
-    Friend k() As CFilter
+    Friend records() As CFilter
     Dim m_Cfilterfile As New CFilterFileGridData
 
     Private Sub ClientFilter_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = Appname & " - " & filename
-        k = BMDFuntions.ParseFilterBMD(ReadTable(filepath & filename, 20))
-        ' A failed parse closes the form during Load; Closing then sees k Is Nothing.
-        If k Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
-        m_Cfilterfile.Bind(DataGrid1, k, "ID", "Name")
+        records = BMDFuntions.ParseFilterBMD(ReadTable(filepath & filename, 20))
+        ' A failed parse closes the form during Load; Closing then sees records Is Nothing.
+        If records Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
+        m_Cfilterfile.Bind(DataGrid1, records, "ID", "Name")
     End Sub
 
     Private Sub ClientFilter_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If k IsNot Nothing AndAlso m_Cfilterfile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
+        If records IsNot Nothing AndAlso m_Cfilterfile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click

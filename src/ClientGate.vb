@@ -6,19 +6,19 @@ Option Strict Off
 ''' </summary>
 Public Class ClientGate
     Friend filename As String, filepath As String
-    Friend k() As CGate
+    Friend records() As CGate
     Dim m_Cgatefile As New CGateFileGridData
 
     Private Sub ClientGate_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = Appname & " - " & filename
-        k = BMDFuntions.ParseGateBMD(ReadTable(filepath & filename, 9))
-        ' A failed parse closes the form during Load; Closing then sees k Is Nothing.
-        If k Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
-        m_Cgatefile.Bind(DataGrid1, k, "ID", "Flag", "MapNum", "X1", "Y1", "X2", "Y2", "Target", "Dir", "Level")
+        records = BMDFuntions.ParseGateBMD(ReadTable(filepath & filename, 9))
+        ' A failed parse closes the form during Load; Closing then sees records Is Nothing.
+        If records Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
+        m_Cgatefile.Bind(DataGrid1, records, "ID", "Flag", "MapNum", "X1", "Y1", "X2", "Y2", "Target", "Dir", "Level")
     End Sub
 
     Private Sub ClientGate_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If k IsNot Nothing AndAlso m_Cgatefile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
+        If records IsNot Nothing AndAlso m_Cgatefile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click

@@ -6,7 +6,7 @@ Option Strict Off
 ''' </summary>
 Public Class ClientItem
     Friend filename As String, filepath As String
-    Friend k() As CItem
+    Friend records() As CItem
     ''' <summary>
     ''' The layout Load finds, kept so that Save writes the file in it again.
     ''' </summary>
@@ -20,10 +20,10 @@ Public Class ClientItem
         Dim length As Integer = FileLen(filepath & filename) - 4
         If length Mod 84 = 0 Then recordsize = 84
         If length Mod 80 = 0 Then recordsize = 80
-        k = BMDFuntions.ParseItemBMD(ReadTable(filepath & filename, recordsize))
-        ' A failed parse closes the form during Load; Closing then sees k Is Nothing.
-        If k Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
-        m_Citemfile.Bind(DataGrid1, k, "ID", "Name", "Hand", "unke", "Drop", "Position", "unkf",
+        records = BMDFuntions.ParseItemBMD(ReadTable(filepath & filename, recordsize))
+        ' A failed parse closes the form during Load; Closing then sees records Is Nothing.
+        If records Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
+        m_Citemfile.Bind(DataGrid1, records, "ID", "Name", "Hand", "unke", "Drop", "Position", "unkf",
             "Skill", "Cols", "Rows", "DamMin", "DamMax", "DefPct", "Defense", "MDur", "Speed",
             "WalkSpeed", "Dur", "unk1", "unk2", "Strength", "Agility", "Energy", "unk3", "unk4",
             "Level", "Value", "unk5", "unk6", "unk7", "unk8", "unka", "unkb", "unkc", "unkd", "unkg",
@@ -32,7 +32,7 @@ Public Class ClientItem
     End Sub
 
     Private Sub ClientItem_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If k IsNot Nothing AndAlso m_Citemfile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
+        If records IsNot Nothing AndAlso m_Citemfile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click

@@ -19,7 +19,7 @@ Public Class ClientItemOption
     ''' Load reads both fields, so the creator sets them before Show, as btnOpenAlternate_Click does.
     ''' </summary>
     Friend filename As String 'These need to be set when the form is created
-    Friend p() As Globals.CIOption
+    Friend records() As Globals.CIOption
     Friend filepath As String
     Private afterCurrentCellChanged As Boolean
     Private Sub ClientItemOption_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -38,20 +38,21 @@ Public Class ClientItemOption
         ' Keep all three calls in step, or a saved file will not decode the same way when it is
         ' next opened.
         Dim p2() As Byte = BMDFuntions.DecryptSBMD(b, 76, 0, 2)
-        p = BMDFuntions.ParseItemOptionBMD(p2)
-        ' A failed parse leaves p as Nothing and the form closes itself from Load. The Closing
-        ' handler checks p first, so no save prompt appears for a file that never loaded.
-        If p Is Nothing Then
+        records = BMDFuntions.ParseItemOptionBMD(p2)
+        ' A failed parse leaves records as Nothing and the form closes itself from Load. The Closing
+        ' handler checks records first, so no save prompt appears for a file that never loaded.
+        If records Is Nothing Then
             Me.Close()
             Me.Dispose()
             Return
         End If
-        ' The grid edits these row wrappers, not p. Changes reach p only through DataUnload.
+        ' The grid edits these row wrappers, not records. Changes reach records only through
+        ' DataUnload.
         m_Citemoptionfile = New CIOptionFileGridData
 
         Dim i As Integer = 0
-        For i = 0 To UBound(p)
-            m_Citemoptionfile.Add(New CIOptionFileRow(p(i)))
+        For i = 0 To UBound(records)
+            m_Citemoptionfile.Add(New CIOptionFileRow(records(i)))
         Next
 
         DataGrid1.DataSource = m_Citemoptionfile
@@ -350,21 +351,21 @@ Public Class ClientItemOption
     End Sub
 
     Private Sub ClientItemOption_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If p Is Nothing Then Return
+        If records Is Nothing Then Return
         ' HasUpdates is reached by late binding (Option Strict Off). The grid's data source must
         ' expose it, or this throws at run time.
         If DataGrid1.DataSource.HasUpdates = True Then
             Dim LastCursor As Object = Cursor.Current
             Cursor.Current = Cursors.WaitCursor
-            ' Edits are copied into p before the prompt. Declining leaves them only in memory, and
-            ' they are dropped when the form closes.
+            ' Edits are copied into records before the prompt. Declining leaves them only in memory,
+            ' and they are dropped when the form closes.
             DataUnload()
             ' Returning without setting e.Cancel lets the form close unsaved. There is no way here
             ' to cancel the close itself.
             If CommonFunctions.PromptToSave() = False Then Return
             Dim filepath As String = Me.filepath + Me.filename
             Dim filedata() As Byte
-            Dim b() As Byte = BMDFuntions.EncodeItemOptionBMD(p)
+            Dim b() As Byte = BMDFuntions.EncodeItemOptionBMD(records)
             filedata = BMDFuntions.EncryptSBMD(b, 76, 0, 2)
             Cursor.Current = LastCursor
             If CommonFunctions.WriteLFile(filepath, filedata) Then
@@ -375,17 +376,17 @@ Public Class ClientItemOption
         End If
     End Sub
     ''' <summary>
-    ''' Only ID and name are copied back into p. The byte values that get saved or exported are
-    ''' always the ones parsed from the file, whatever was typed in those grid columns. The loop
-    ''' indexes p by the list position, so the list must not hold more rows than p.
+    ''' Only ID and name are copied back into records. The byte values that get saved or exported
+    ''' are always the ones parsed from the file, whatever was typed in those grid columns. The loop
+    ''' indexes records by the list position, so the list must not hold more rows than records.
     ''' </summary>
     Private Sub DataUnload()
         Dim Count As Integer = m_Citemoptionfile.Count
         Dim i As Integer = 0
 
         For i = 0 To Count - 1
-            p(i).ID = m_Citemoptionfile(i).ID
-            p(i).name = m_Citemoptionfile(i).Name
+            records(i).ID = m_Citemoptionfile(i).ID
+            records(i).name = m_Citemoptionfile(i).Name
         Next
 
     End Sub
@@ -396,7 +397,7 @@ Public Class ClientItemOption
         DataUnload()
         Dim filepath As String = Me.filepath + Me.filename
         Dim filedata() As Byte
-        Dim b() As Byte = BMDFuntions.EncodeItemOptionBMD(p)
+        Dim b() As Byte = BMDFuntions.EncodeItemOptionBMD(records)
         ' These are the same encode and encrypt steps that Closing uses, so both save paths
         ' produce identical files.
         filedata = BMDFuntions.EncryptSBMD(b, 76, 0, 2)
@@ -413,59 +414,59 @@ Public Class ClientItemOption
         If DataGrid1.DataSource.HasUpdates Then
             DataUnload()
         End If
-        ' There is one output line per entry in p. Each line has 45 tab-separated fields: ID, name
-        ' and 43 bytes. The last field has no trailing tab.
-        Dim outputarray(UBound(p)) As String
+        ' There is one output line per entry in records. Each line has 45 tab-separated fields: ID,
+        ' name and 43 bytes. The last field has no trailing tab.
+        Dim outputarray(UBound(records)) As String
         For i As Integer = 0 To UBound(outputarray)
-            outputarray(i) = p(i).ID.ToString & vbTab
-            outputarray(i) += p(i).name.ToString & vbTab
-            outputarray(i) += p(i).bytea.ToString & vbTab
-            outputarray(i) += p(i).byteb.ToString & vbTab
-            outputarray(i) += p(i).bytec.ToString & vbTab
-            outputarray(i) += p(i).byted.ToString & vbTab
-            outputarray(i) += p(i).bytee.ToString & vbTab
-            outputarray(i) += p(i).bytef.ToString & vbTab
-            outputarray(i) += p(i).byteg.ToString & vbTab
-            outputarray(i) += p(i).byteh.ToString & vbTab
-            outputarray(i) += p(i).bytei.ToString & vbTab
-            outputarray(i) += p(i).bytej.ToString & vbTab
-            outputarray(i) += p(i).bytek.ToString & vbTab
-            outputarray(i) += p(i).bytel.ToString & vbTab
-            outputarray(i) += p(i).bytem.ToString & vbTab
-            outputarray(i) += p(i).byten.ToString & vbTab
-            outputarray(i) += p(i).byteo.ToString & vbTab
+            outputarray(i) = records(i).ID.ToString & vbTab
+            outputarray(i) += records(i).name.ToString & vbTab
+            outputarray(i) += records(i).bytea.ToString & vbTab
+            outputarray(i) += records(i).byteb.ToString & vbTab
+            outputarray(i) += records(i).bytec.ToString & vbTab
+            outputarray(i) += records(i).byted.ToString & vbTab
+            outputarray(i) += records(i).bytee.ToString & vbTab
+            outputarray(i) += records(i).bytef.ToString & vbTab
+            outputarray(i) += records(i).byteg.ToString & vbTab
+            outputarray(i) += records(i).byteh.ToString & vbTab
+            outputarray(i) += records(i).bytei.ToString & vbTab
+            outputarray(i) += records(i).bytej.ToString & vbTab
+            outputarray(i) += records(i).bytek.ToString & vbTab
+            outputarray(i) += records(i).bytel.ToString & vbTab
+            outputarray(i) += records(i).bytem.ToString & vbTab
+            outputarray(i) += records(i).byten.ToString & vbTab
+            outputarray(i) += records(i).byteo.ToString & vbTab
 
             'Second Row
-            outputarray(i) += p(i).bytep.ToString & vbTab
-            outputarray(i) += p(i).byteq.ToString & vbTab
-            outputarray(i) += p(i).byter.ToString & vbTab
-            outputarray(i) += p(i).bytes.ToString & vbTab
-            outputarray(i) += p(i).bytet.ToString & vbTab
-            outputarray(i) += p(i).byteu.ToString & vbTab
-            outputarray(i) += p(i).bytev.ToString & vbTab
-            outputarray(i) += p(i).bytew.ToString & vbTab
-            outputarray(i) += p(i).bytex.ToString & vbTab
-            outputarray(i) += p(i).bytey.ToString & vbTab
-            outputarray(i) += p(i).bytez.ToString & vbTab
-            outputarray(i) += p(i).byteAA.ToString & vbTab
+            outputarray(i) += records(i).bytep.ToString & vbTab
+            outputarray(i) += records(i).byteq.ToString & vbTab
+            outputarray(i) += records(i).byter.ToString & vbTab
+            outputarray(i) += records(i).bytes.ToString & vbTab
+            outputarray(i) += records(i).bytet.ToString & vbTab
+            outputarray(i) += records(i).byteu.ToString & vbTab
+            outputarray(i) += records(i).bytev.ToString & vbTab
+            outputarray(i) += records(i).bytew.ToString & vbTab
+            outputarray(i) += records(i).bytex.ToString & vbTab
+            outputarray(i) += records(i).bytey.ToString & vbTab
+            outputarray(i) += records(i).bytez.ToString & vbTab
+            outputarray(i) += records(i).byteAA.ToString & vbTab
 
             'Third Row
-            outputarray(i) += p(i).byteBB.ToString & vbTab
-            outputarray(i) += p(i).byteCC.ToString & vbTab
-            outputarray(i) += p(i).byteDD.ToString & vbTab
-            outputarray(i) += p(i).byteEE.ToString & vbTab
-            outputarray(i) += p(i).byteFF.ToString & vbTab
-            outputarray(i) += p(i).byteGG.ToString & vbTab
-            outputarray(i) += p(i).byteHH.ToString & vbTab
-            outputarray(i) += p(i).byteII.ToString & vbTab
-            outputarray(i) += p(i).byteJJ.ToString & vbTab
-            outputarray(i) += p(i).byteKK.ToString & vbTab
-            outputarray(i) += p(i).byteLL.ToString & vbTab
-            outputarray(i) += p(i).byteMM.ToString & vbTab
-            outputarray(i) += p(i).byteNN.ToString & vbTab
-            outputarray(i) += p(i).byteOO.ToString & vbTab
-            outputarray(i) += p(i).bytePP.ToString & vbTab
-            outputarray(i) += p(i).byteQQ.ToString
+            outputarray(i) += records(i).byteBB.ToString & vbTab
+            outputarray(i) += records(i).byteCC.ToString & vbTab
+            outputarray(i) += records(i).byteDD.ToString & vbTab
+            outputarray(i) += records(i).byteEE.ToString & vbTab
+            outputarray(i) += records(i).byteFF.ToString & vbTab
+            outputarray(i) += records(i).byteGG.ToString & vbTab
+            outputarray(i) += records(i).byteHH.ToString & vbTab
+            outputarray(i) += records(i).byteII.ToString & vbTab
+            outputarray(i) += records(i).byteJJ.ToString & vbTab
+            outputarray(i) += records(i).byteKK.ToString & vbTab
+            outputarray(i) += records(i).byteLL.ToString & vbTab
+            outputarray(i) += records(i).byteMM.ToString & vbTab
+            outputarray(i) += records(i).byteNN.ToString & vbTab
+            outputarray(i) += records(i).byteOO.ToString & vbTab
+            outputarray(i) += records(i).bytePP.ToString & vbTab
+            outputarray(i) += records(i).byteQQ.ToString
         Next
 
         ' The dialog starts in the source file's folder with the source name filled in.

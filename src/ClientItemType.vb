@@ -6,19 +6,19 @@ Option Strict Off
 ''' </summary>
 Public Class ClientItemType
     Friend filename As String, filepath As String
-    Friend k() As CIType
+    Friend records() As CIType
     Dim m_Citypefile As New CITypeFileGridData
 
     Private Sub ClientItemType_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = Appname & " - " & filename
-        k = BMDFuntions.ParseItemTypeBMD(ReadTable(filepath & filename, 4))
-        ' A failed parse closes the form during Load; Closing then sees k Is Nothing.
-        If k Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
-        m_Citypefile.Bind(DataGrid1, k, "ID", "Flag")
+        records = BMDFuntions.ParseItemTypeBMD(ReadTable(filepath & filename, 4))
+        ' A failed parse closes the form during Load; Closing then sees records Is Nothing.
+        If records Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
+        m_Citypefile.Bind(DataGrid1, records, "ID", "Flag")
     End Sub
 
     Private Sub ClientItemType_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If k IsNot Nothing AndAlso m_Citypefile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
+        If records IsNot Nothing AndAlso m_Citypefile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click

@@ -6,19 +6,19 @@ Option Strict Off
 ''' </summary>
 Public Class ClientMobSkill
     Friend filename As String, filepath As String
-    Friend k() As CMobSkill
+    Friend records() As CMobSkill
     Dim m_Cmobskillfile As New CMobSkillFileGridData
 
     Private Sub ClientMobSkill_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = Appname & " - " & filename
-        k = BMDFuntions.ParseMobSkillBMD(ReadTable(filepath & filename, 28))
-        ' A failed parse closes the form during Load; Closing then sees k Is Nothing.
-        If k Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
-        m_Cmobskillfile.Bind(DataGrid1, k, "ID", "ASkill", "BSkill", "CSkill", "DSkill", "ESkill", "FSkill")
+        records = BMDFuntions.ParseMobSkillBMD(ReadTable(filepath & filename, 28))
+        ' A failed parse closes the form during Load; Closing then sees records Is Nothing.
+        If records Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
+        m_Cmobskillfile.Bind(DataGrid1, records, "ID", "ASkill", "BSkill", "CSkill", "DSkill", "ESkill", "FSkill")
     End Sub
 
     Private Sub ClientMobSkill_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If k IsNot Nothing AndAlso m_Cmobskillfile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
+        If records IsNot Nothing AndAlso m_Cmobskillfile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click

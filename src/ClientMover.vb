@@ -6,19 +6,19 @@ Option Strict Off
 ''' </summary>
 Public Class ClientMover
     Friend filename As String, filepath As String
-    Friend k() As CMover
+    Friend records() As CMover
     Dim m_Cmoverfile As New CMoverFileGridData
 
     Private Sub ClientMover_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = Appname & " - " & filename
-        k = BMDFuntions.ParseMoverBMD(ReadTable(filepath & filename, 80))
-        ' A failed parse closes the form during Load; Closing then sees k Is Nothing.
-        If k Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
-        m_Cmoverfile.Bind(DataGrid1, k, "ID", "Sname", "Cname", "Level", "Cost", "Gate")
+        records = BMDFuntions.ParseMoverBMD(ReadTable(filepath & filename, 80))
+        ' A failed parse closes the form during Load; Closing then sees records Is Nothing.
+        If records Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
+        m_Cmoverfile.Bind(DataGrid1, records, "ID", "Sname", "Cname", "Level", "Cost", "Gate")
     End Sub
 
     Private Sub ClientMover_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If k IsNot Nothing AndAlso m_Cmoverfile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
+        If records IsNot Nothing AndAlso m_Cmoverfile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click

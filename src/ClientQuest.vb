@@ -8,7 +8,7 @@ Option Strict Off
 ''' </summary>
 Public Class ClientQuest
     Friend filename As String, filepath As String
-    Friend k() As CQuest
+    Friend records() As CQuest
     Dim m_Cquestfile As New CQuestFileGridData
     Dim m_Crewardfile As New CQuestRewardGridData
     Dim m_Crequirefile As New CQuestRequireGridData
@@ -22,16 +22,16 @@ Public Class ClientQuest
         If ClientTestVersion = 1 Then filename = "Questtest.bmd"
         filepath = ClientPath & "\" & CDATA & "\" & CLOCAL & "\"
         Me.Text = Appname & " - " & filename
-        k = BMDFuntions.ParseQuestBMD(ReadTable(filepath & filename, 680))
-        ' A failed parse closes the form during Load; Closing then sees k Is Nothing.
-        If k Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
+        records = BMDFuntions.ParseQuestBMD(ReadTable(filepath & filename, 680))
+        ' A failed parse closes the form during Load; Closing then sees records Is Nothing.
+        If records Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
         ' The lower grids show quest 0, where the field quest starts, before the quest grid is bound.
-        m_Crewardfile.Bind(DataGrid2, k(0).param, "unk1", "unk2", "itemtype", "itemnum", "itemmod",
+        m_Crewardfile.Bind(DataGrid2, records(0).param, "unk1", "unk2", "itemtype", "itemnum", "itemmod",
             "itemqty", "requirenum", "dwsm", "dkbk", "eme", "mg", "dl", "startmsg", "duringmsg",
             "endmsg", "completemsg")
-        m_Crequirefile.Bind(DataGrid3, k(0).require, "unk1", "unk2", "unk3", "number", "chartype",
+        m_Crequirefile.Bind(DataGrid3, records(0).require, "unk1", "unk2", "unk3", "number", "chartype",
             "minlevel", "maxlevel", "unk4", "zen", "msgnum")
-        m_Cquestfile.Bind(DataGrid1, k, "params", "unk1", "requires", "unk2", "npc", "name", "unk3")
+        m_Cquestfile.Bind(DataGrid1, records, "params", "unk1", "requires", "unk2", "npc", "name", "unk3")
     End Sub
 
     ''' <summary>
@@ -59,7 +59,7 @@ Public Class ClientQuest
     End Sub
 
     Private Sub ClientQuest_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If k IsNot Nothing AndAlso (m_Cquestfile.HasUpdates Or m_Crewardfile.HasUpdates Or m_Crequirefile.HasUpdates) AndAlso PromptToSave() Then btnSave_Click(sender, e)
+        If records IsNot Nothing AndAlso (m_Cquestfile.HasUpdates Or m_Crewardfile.HasUpdates Or m_Crequirefile.HasUpdates) AndAlso PromptToSave() Then btnSave_Click(sender, e)
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click

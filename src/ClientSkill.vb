@@ -14,7 +14,7 @@ Public Class ClientSkill
     ''' a directory separator.
     ''' </summary>
     Friend filename As String, filepath As String
-    Friend k() As CSkill
+    Friend records() As CSkill
     Dim afterCurrentCellChanged As Boolean
     ''' <summary>
     ''' Layout flag chosen in Load: 2 for 52-byte records, 0 for 60-byte records. Save passes the
@@ -57,18 +57,19 @@ Public Class ClientSkill
         Dim crc As New FenraTo.ValrerelCRC
         txtCRC.Text = crc.GetECRC(filepath, filename, crcdata)
 
-        k = BMDFuntions.ParseSkillBMD(id)
-        ' A failed parse closes the form during Load. The Closing handler then sees k Is Nothing
-        ' and skips the save prompt.
-        If k Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
+        records = BMDFuntions.ParseSkillBMD(id)
+        ' A failed parse closes the form during Load. The Closing handler then sees records Is
+        ' Nothing and skips the save prompt.
+        If records Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
 
-        ' Grid rows are built from k in order, so row i matches k(i). DataUnload depends on that.
+        ' Grid rows are built from records in order, so row i matches records(i). DataUnload
+        ' depends on that.
         m_Cskillfile = New CSkillFileGridData()
 
         Dim i As Integer
 
-        For i = 0 To UBound(k)
-            m_Cskillfile.Add(New CSkillFileRow(k(i)))
+        For i = 0 To UBound(records)
+            m_Cskillfile.Add(New CSkillFileRow(records(i)))
         Next
 
         ' Populate datagrid
@@ -314,21 +315,21 @@ Public Class ClientSkill
     End Sub
 
     Private Sub ClientSkill_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If k Is Nothing Then Exit Sub
+        If records Is Nothing Then Exit Sub
         ' If data grid has been changed then check whether
         ' to save data to file.
         If DataGrid1.DataSource.HasUpdates Then
             Dim temp As Object
             temp = System.Windows.Forms.Cursor.Current
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-            ' Grid edits live in m_Cskillfile, but k is what gets encoded. This copy must happen
-            ' before EncodeSkillBMD.
+            ' Grid edits live in m_Cskillfile, but records is what gets encoded. This copy must
+            ' happen before EncodeSkillBMD.
             DataUnload()
             If PromptToSave() Then
                 Dim path As String = filepath & filename
                 ' Encode first, then encrypt, with the same fsjmp and reclen found at load, so the
                 ' record size does not change.
-                Dim sd() As Byte = BMDFuntions.EncodeSkillBMD(k, fsjmp)
+                Dim sd() As Byte = BMDFuntions.EncodeSkillBMD(records, fsjmp)
                 Dim d() As Byte = BMDFuntions.EncryptSBMD(sd, reclen, 0, fsjmp)
                 System.Windows.Forms.Cursor.Current = temp
                 If WriteLFile(path, d) Then
@@ -345,8 +346,8 @@ Public Class ClientSkill
 
 #Region "Subs"
     ''' <summary>
-    ''' Copies row i to k(i) by position. The grid must not hold more rows than k. The unka to unkh
-    ''' fields are copied even in the 52 layout, where they are not shown.
+    ''' Copies row i to records(i) by position. The grid must not hold more rows than records. The
+    ''' unka to unkh fields are copied even in the 52 layout, where they are not shown.
     ''' </summary>
     Private Sub DataUnload()
         ' Copy data from data grid to array.
@@ -355,37 +356,37 @@ Public Class ClientSkill
 
         For i = 0 To count - 1
             ' Late-bound member access; this relies on Option Strict Off.
-            k(i).ID = m_Cskillfile.Item(i).ID
-            k(i).Name = m_Cskillfile.Item(i).Name
-            k(i).DL = m_Cskillfile.Item(i).DL
-            k(i).Level = m_Cskillfile.Item(i).Level
-            k(i).Damage = m_Cskillfile.Item(i).Damage
-            k(i).Mana = m_Cskillfile.Item(i).Mana
-            k(i).unk1 = m_Cskillfile.Item(i).unk1
-            k(i).AG = m_Cskillfile.Item(i).AG
-            k(i).unk2 = m_Cskillfile.Item(i).unk2
-            k(i).Distance = m_Cskillfile.Item(i).Distance
-            k(i).unk3 = m_Cskillfile.Item(i).unk3
-            k(i).unk4 = m_Cskillfile.Item(i).unk4
-            k(i).unk6 = m_Cskillfile.Item(i).unk6
-            k(i).unk5 = m_Cskillfile.Item(i).unk5
-            k(i).Skill = m_Cskillfile.Item(i).Skill
-            k(i).Magic = m_Cskillfile.Item(i).Magic
-            k(i).unk7 = m_Cskillfile.Item(i).unk7
-            k(i).unk8 = m_Cskillfile.Item(i).unk8
-            k(i).unk9 = m_Cskillfile.Item(i).unk9
-            k(i).DWSM = m_Cskillfile.Item(i).DWSM
-            k(i).DKBK = m_Cskillfile.Item(i).DKBK
-            k(i).EME = m_Cskillfile.Item(i).EME
-            k(i).MG = m_Cskillfile.Item(i).MG
-            k(i).unka = m_Cskillfile.Item(i).unka
-            k(i).unkb = m_Cskillfile.Item(i).unkb
-            k(i).unkc = m_Cskillfile.Item(i).unkc
-            k(i).unkd = m_Cskillfile.Item(i).unkd
-            k(i).unke = m_Cskillfile.Item(i).unke
-            k(i).unkf = m_Cskillfile.Item(i).unkf
-            k(i).unkg = m_Cskillfile.Item(i).unkg
-            k(i).unkh = m_Cskillfile.Item(i).unkh
+            records(i).ID = m_Cskillfile.Item(i).ID
+            records(i).Name = m_Cskillfile.Item(i).Name
+            records(i).DL = m_Cskillfile.Item(i).DL
+            records(i).Level = m_Cskillfile.Item(i).Level
+            records(i).Damage = m_Cskillfile.Item(i).Damage
+            records(i).Mana = m_Cskillfile.Item(i).Mana
+            records(i).unk1 = m_Cskillfile.Item(i).unk1
+            records(i).AG = m_Cskillfile.Item(i).AG
+            records(i).unk2 = m_Cskillfile.Item(i).unk2
+            records(i).Distance = m_Cskillfile.Item(i).Distance
+            records(i).unk3 = m_Cskillfile.Item(i).unk3
+            records(i).unk4 = m_Cskillfile.Item(i).unk4
+            records(i).unk6 = m_Cskillfile.Item(i).unk6
+            records(i).unk5 = m_Cskillfile.Item(i).unk5
+            records(i).Skill = m_Cskillfile.Item(i).Skill
+            records(i).Magic = m_Cskillfile.Item(i).Magic
+            records(i).unk7 = m_Cskillfile.Item(i).unk7
+            records(i).unk8 = m_Cskillfile.Item(i).unk8
+            records(i).unk9 = m_Cskillfile.Item(i).unk9
+            records(i).DWSM = m_Cskillfile.Item(i).DWSM
+            records(i).DKBK = m_Cskillfile.Item(i).DKBK
+            records(i).EME = m_Cskillfile.Item(i).EME
+            records(i).MG = m_Cskillfile.Item(i).MG
+            records(i).unka = m_Cskillfile.Item(i).unka
+            records(i).unkb = m_Cskillfile.Item(i).unkb
+            records(i).unkc = m_Cskillfile.Item(i).unkc
+            records(i).unkd = m_Cskillfile.Item(i).unkd
+            records(i).unke = m_Cskillfile.Item(i).unke
+            records(i).unkf = m_Cskillfile.Item(i).unkf
+            records(i).unkg = m_Cskillfile.Item(i).unkg
+            records(i).unkh = m_Cskillfile.Item(i).unkh
 
         Next
     End Sub
@@ -397,7 +398,7 @@ Public Class ClientSkill
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
         DataUnload()
         Dim path As String = filepath & filename
-        Dim sd() As Byte = BMDFuntions.EncodeSkillBMD(k, fsjmp)
+        Dim sd() As Byte = BMDFuntions.EncodeSkillBMD(records, fsjmp)
         Dim d() As Byte = BMDFuntions.EncryptSBMD(sd, reclen, 0, fsjmp)
         System.Windows.Forms.Cursor.Current = temp
         If WriteLFile(path, d) Then
@@ -411,44 +412,44 @@ Public Class ClientSkill
     End Sub
 
     Private Sub btnExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExport.Click
-        ' Export reads from k, so pending grid edits are copied in first.
+        ' Export reads from records, so pending grid edits are copied in first.
         If DataGrid1.DataSource.HasUpdates Then DataUnload()
         ' One output line per record, with fields in the same order as DataUnload.
-        Dim s(UBound(k)) As String
+        Dim s(UBound(records)) As String
         Dim i As Integer
         For i = 0 To UBound(s)
-            s(i) = k(i).ID.ToString & vbTab
-            s(i) &= k(i).Name.ToString & vbTab
-            s(i) &= k(i).DL.ToString & vbTab
-            s(i) &= k(i).Level.ToString & vbTab
-            s(i) &= k(i).Damage.ToString & vbTab
-            s(i) &= k(i).Mana.ToString & vbTab
-            s(i) &= k(i).unk1.ToString & vbTab
-            s(i) &= k(i).AG.ToString & vbTab
-            s(i) &= k(i).unk2.ToString & vbTab
-            s(i) &= k(i).Distance.ToString & vbTab
-            s(i) &= k(i).unk3.ToString & vbTab
-            s(i) &= k(i).unk4.ToString & vbTab
-            s(i) &= k(i).unk6.ToString & vbTab
-            s(i) &= k(i).unk5.ToString & vbTab
-            s(i) &= k(i).Skill.ToString & vbTab
-            s(i) &= k(i).Magic.ToString & vbTab
-            s(i) &= k(i).unk7.ToString & vbTab
-            s(i) &= k(i).unk8.ToString & vbTab
-            s(i) &= k(i).unk9.ToString & vbTab
-            s(i) &= k(i).DWSM.ToString & vbTab
-            s(i) &= k(i).DKBK.ToString & vbTab
-            s(i) &= k(i).EME.ToString & vbTab
-            s(i) &= k(i).MG.ToString & vbTab
-            s(i) &= k(i).unka.ToString & vbTab
-            s(i) &= k(i).unkb.ToString & vbTab
-            s(i) &= k(i).unkc.ToString & vbTab
-            s(i) &= k(i).unkd.ToString & vbTab
-            s(i) &= k(i).unke.ToString & vbTab
-            s(i) &= k(i).unkf.ToString & vbTab
-            s(i) &= k(i).unkg.ToString & vbTab
+            s(i) = records(i).ID.ToString & vbTab
+            s(i) &= records(i).Name.ToString & vbTab
+            s(i) &= records(i).DL.ToString & vbTab
+            s(i) &= records(i).Level.ToString & vbTab
+            s(i) &= records(i).Damage.ToString & vbTab
+            s(i) &= records(i).Mana.ToString & vbTab
+            s(i) &= records(i).unk1.ToString & vbTab
+            s(i) &= records(i).AG.ToString & vbTab
+            s(i) &= records(i).unk2.ToString & vbTab
+            s(i) &= records(i).Distance.ToString & vbTab
+            s(i) &= records(i).unk3.ToString & vbTab
+            s(i) &= records(i).unk4.ToString & vbTab
+            s(i) &= records(i).unk6.ToString & vbTab
+            s(i) &= records(i).unk5.ToString & vbTab
+            s(i) &= records(i).Skill.ToString & vbTab
+            s(i) &= records(i).Magic.ToString & vbTab
+            s(i) &= records(i).unk7.ToString & vbTab
+            s(i) &= records(i).unk8.ToString & vbTab
+            s(i) &= records(i).unk9.ToString & vbTab
+            s(i) &= records(i).DWSM.ToString & vbTab
+            s(i) &= records(i).DKBK.ToString & vbTab
+            s(i) &= records(i).EME.ToString & vbTab
+            s(i) &= records(i).MG.ToString & vbTab
+            s(i) &= records(i).unka.ToString & vbTab
+            s(i) &= records(i).unkb.ToString & vbTab
+            s(i) &= records(i).unkc.ToString & vbTab
+            s(i) &= records(i).unkd.ToString & vbTab
+            s(i) &= records(i).unke.ToString & vbTab
+            s(i) &= records(i).unkf.ToString & vbTab
+            s(i) &= records(i).unkg.ToString & vbTab
             ' Last field has no trailing tab.
-            s(i) &= k(i).unkh.ToString
+            s(i) &= records(i).unkh.ToString
         Next
         ExportSave.FileName = filename
         ExportSave.InitialDirectory = filepath

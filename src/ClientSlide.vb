@@ -7,21 +7,21 @@ Option Strict Off
 ''' </summary>
 Public Class ClientSlide
     Friend filename As String, filepath As String
-    Friend k() As CSlide
+    Friend records() As CSlide
     Dim m_Cslidefile As New CSlideFileGridData
 
     Private Sub ClientSlide_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = Appname & " - " & filename
         ' The file has no single record size, so the mask runs on through the whole file.
-        k = BMDFuntions.ParseSlideBMD(BMDFuntions.DecryptBMD(ReadLFile(filepath & filename)))
-        ' A failed parse closes the form during Load; Closing then sees k Is Nothing.
-        If k Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
+        records = BMDFuntions.ParseSlideBMD(BMDFuntions.DecryptBMD(ReadLFile(filepath & filename)))
+        ' A failed parse closes the form during Load; Closing then sees records Is Nothing.
+        If records Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
         ' Row 0 holds the file's header, and the first row of each group (Type) its Level and Slides.
-        m_Cslidefile.Bind(DataGrid1, k, "Header", "Type", "ID", "Level", "Slides", "Name")
+        m_Cslidefile.Bind(DataGrid1, records, "Header", "Type", "ID", "Level", "Slides", "Name")
     End Sub
 
     Private Sub ClientSlide_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If k IsNot Nothing AndAlso m_Cslidefile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
+        If records IsNot Nothing AndAlso m_Cslidefile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click

@@ -6,19 +6,19 @@ Option Strict Off
 ''' </summary>
 Public Class ClientText
     Friend filename As String, filepath As String
-    Friend k() As CText
+    Friend records() As CText
     Dim m_Ctextfile As New CTextFileGridData
 
     Private Sub ClientText_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = Appname & " - " & filename
-        k = BMDFuntions.ParseTextBMD(ReadTable(filepath & filename, 300))
-        ' A failed parse closes the form during Load; Closing then sees k Is Nothing.
-        If k Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
-        m_Ctextfile.Bind(DataGrid1, k, "ID", "Name")
+        records = BMDFuntions.ParseTextBMD(ReadTable(filepath & filename, 300))
+        ' A failed parse closes the form during Load; Closing then sees records Is Nothing.
+        If records Is Nothing Then Me.Close() : Me.Dispose() : Exit Sub
+        m_Ctextfile.Bind(DataGrid1, records, "ID", "Name")
     End Sub
 
     Private Sub ClientText_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If k IsNot Nothing AndAlso m_Ctextfile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
+        If records IsNot Nothing AndAlso m_Ctextfile.HasUpdates AndAlso PromptToSave() Then btnSave_Click(sender, e)
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
