@@ -6,8 +6,8 @@ Public Module WTFFunctions
         Dim packposition As Integer = 28
         Dim filelength As Integer 'filelength will store the length of the data to be parsed
         Dim p, q As Integer
-        Dim num3 As String
-        Dim num4 As Integer
+        Dim lowbyte As String
+        Dim msglength As Integer
         Dim WTFstorage(1000) As SLWTF
         Dim lastarraypos As Integer
 
@@ -32,19 +32,19 @@ Public Module WTFFunctions
             WTFstorage(lastarraypos).Number = Asc(Mid(filedata, datapos, 1))
             WTFstorage(lastarraypos).Type = Asc(Mid(filedata, datapos + 1, 1))
 
-            num3 = Mid(filedata, datapos + 2, 1) 'get lsb bit from file
+            lowbyte = Mid(filedata, datapos + 2, 1) 'get lsb bit from file
             ' The length is stored low byte first. For example, bytes 16 and 1 give 16 + 1 * 256 =
             ' 272.
-            num4 = Asc(num3) + Asc(Mid(filedata, datapos + 3, 1)) * 256
-            WTFstorage(lastarraypos).Length = num4
-            If num4 <> 0 Then
-                For p = datapos + 4 To datapos + 3 + num4
+            msglength = Asc(lowbyte) + Asc(Mid(filedata, datapos + 3, 1)) * 256
+            WTFstorage(lastarraypos).Length = msglength
+            If msglength <> 0 Then
+                For p = datapos + 4 To datapos + 3 + msglength
                     If p <= filelength Then
-                        ' Each message byte is masked with Xor 202, which the encoders apply again
-                        ' to restore the text. The p <= filelength check stops at the end of the
-                        ' data, so a cut-off last record can have a Message shorter than its
+                        ' Each message byte is masked with Xor WTFMASK, which the encoders apply
+                        ' again to restore the text. The p <= filelength check stops at the end of
+                        ' the data, so a cut-off last record can have a Message shorter than its
                         ' Length.
-                        WTFstorage(lastarraypos).Message = WTFstorage(lastarraypos).Message & Chr(Asc(Mid(filedata, p, 1)) Xor 202)
+                        WTFstorage(lastarraypos).Message = WTFstorage(lastarraypos).Message & Chr(Asc(Mid(filedata, p, 1)) Xor WTFMASK)
                     End If
                 Next
             Else
@@ -53,7 +53,7 @@ Public Module WTFFunctions
 
             ' This skips the number, type and length bytes plus the message, and Next adds one
             ' more. With a 5-byte message, the next record starts 9 characters later.
-            datapos += 3 + num4
+            datapos += 3 + msglength
             lastarraypos = lastarraypos + 1
         Next datapos
         ' This trims the array to exactly the records read. If the file is only a header,
@@ -69,8 +69,8 @@ Public Module WTFFunctions
         Dim packposition As Integer = 28
         Dim filelength As Integer 'filelength will store the length of the data to be parsed
         Dim p, q As Integer
-        Dim num3 As String
-        Dim num4 As Integer
+        Dim lowbyte As String
+        Dim msglength As Integer
         Dim WTFstorage(1000) As CWTF
         Dim lastarraypos As Integer
 
@@ -94,20 +94,20 @@ Public Module WTFFunctions
             WTFstorage(lastarraypos).Number = Asc(Mid(filedata, datapos, 1))
             WTFstorage(lastarraypos).Type = Asc(Mid(filedata, datapos + 1, 1))
 
-            num3 = Mid(filedata, datapos + 2, 1) 'get lsb bit from file
-            num4 = Asc(num3) + Asc(Mid(filedata, datapos + 3, 1)) * 256
-            WTFstorage(lastarraypos).Length = num4
-            If num4 <> 0 Then
-                For p = datapos + 4 To datapos + 3 + num4
+            lowbyte = Mid(filedata, datapos + 2, 1) 'get lsb bit from file
+            msglength = Asc(lowbyte) + Asc(Mid(filedata, datapos + 3, 1)) * 256
+            WTFstorage(lastarraypos).Length = msglength
+            If msglength <> 0 Then
+                For p = datapos + 4 To datapos + 3 + msglength
                     If p <= filelength Then
-                        WTFstorage(lastarraypos).Message = WTFstorage(lastarraypos).Message & Chr(Asc(Mid(filedata, p, 1)) Xor 202)
+                        WTFstorage(lastarraypos).Message = WTFstorage(lastarraypos).Message & Chr(Asc(Mid(filedata, p, 1)) Xor WTFMASK)
                     End If
                 Next
             Else
                 WTFstorage(lastarraypos).Message = ""
             End If
 
-            datapos += 3 + num4
+            datapos += 3 + msglength
             lastarraypos = lastarraypos + 1
         Next datapos
         ReDim Preserve WTFstorage(lastarraypos - 1)
@@ -117,24 +117,23 @@ Public Module WTFFunctions
     Function EncodeServerWTF(ByVal WTFdata As Array) As String
         Dim z As String
         Dim y As String
-        Dim ep, q, p, num1, num2, datapos As Integer
-        Dim lodsb As Integer
-        datapos = 0
+        Dim ep, q, p, num1, num2 As Integer
+        Dim msglength As Integer
         p = UBound(WTFdata, 1)
         ' SWTFHeader is set by whichever parse ran last, server or client.
         y = SWTFHeader
         For q = 0 To p
             y = y & Chr(WTFdata(q).Number)
             y = y & Chr(WTFdata(q).Type)
-            lodsb = WTFdata(q).Length
+            msglength = WTFdata(q).Length
             ' The written length comes from the Length field, not from Message. After editing a
             ' message, Length must be updated to match. For example, 300 is written as 44 then 1.
-            num1 = lodsb Mod 256
-            num2 = (lodsb - num1) \ 256
+            num1 = msglength Mod 256
+            num2 = (msglength - num1) \ 256
             y = y & Chr(num1)
             y = y & Chr(num2)
             For ep = 1 To Len(WTFdata(q).Message)
-                z = z & Chr(Asc(Mid(WTFdata(q).Message, ep, 1)) Xor 202)
+                z = z & Chr(Asc(Mid(WTFdata(q).Message, ep, 1)) Xor WTFMASK)
             Next
             y = y & z
             z = ""
@@ -146,21 +145,20 @@ Public Module WTFFunctions
     Function EncodeClientWTF(ByVal WTFdata As Array) As String
         Dim z As String
         Dim y As String
-        Dim ep, q, p, num1, num2, datapos As Integer
-        Dim lodsb As Integer
-        datapos = 0
+        Dim ep, q, p, num1, num2 As Integer
+        Dim msglength As Integer
         p = UBound(WTFdata, 1)
         y = SWTFHeader
         For q = 0 To p
             y = y & Chr(WTFdata(q).Number)
             y = y & Chr(WTFdata(q).Type)
-            lodsb = WTFdata(q).Length
-            num1 = lodsb Mod 256
-            num2 = (lodsb - num1) \ 256
+            msglength = WTFdata(q).Length
+            num1 = msglength Mod 256
+            num2 = (msglength - num1) \ 256
             y = y & Chr(num1)
             y = y & Chr(num2)
             For ep = 1 To Len(WTFdata(q).Message)
-                z = z & Chr(Asc(Mid(WTFdata(q).Message, ep, 1)) Xor 202)
+                z = z & Chr(Asc(Mid(WTFdata(q).Message, ep, 1)) Xor WTFMASK)
             Next
             y = y & z
             z = ""
