@@ -124,7 +124,7 @@ err1: MsgBox("File Is Not A Valid MoveReq.BMD format")
         For num = 0 To UBound(rawMoverFile) Step dataIncrements
             ' These offsets mirror ParseMoverBMD, so a parsed file writes back with the same
             ' layout.
-            tempIntarray = (CVTIntegerToByte(rawdata(i).ID))
+            tempIntarray = CVTIntegerToByte(rawdata(i).ID)
             rawMoverFile(num) = tempIntarray(0)
             rawMoverFile(num + 1) = tempIntarray(1)
             rawMoverFile(num + 2) = tempIntarray(2)
@@ -145,17 +145,17 @@ err1: MsgBox("File Is Not A Valid MoveReq.BMD format")
                     rawMoverFile(num + 36 + j) = 0
                 End If
             Next j
-            tempIntarray = (CVTIntegerToByte(rawdata(i).Level))
+            tempIntarray = CVTIntegerToByte(rawdata(i).Level)
             rawMoverFile(num + 68) = tempIntarray(0)
             rawMoverFile(num + 69) = tempIntarray(1)
             rawMoverFile(num + 70) = tempIntarray(2)
             rawMoverFile(num + 71) = tempIntarray(3)
-            tempIntarray = (CVTIntegerToByte(rawdata(i).Cost))
+            tempIntarray = CVTIntegerToByte(rawdata(i).Cost)
             rawMoverFile(num + 72) = tempIntarray(0)
             rawMoverFile(num + 73) = tempIntarray(1)
             rawMoverFile(num + 74) = tempIntarray(2)
             rawMoverFile(num + 75) = tempIntarray(3)
-            tempIntarray = (CVTIntegerToByte(rawdata(i).Gate))
+            tempIntarray = CVTIntegerToByte(rawdata(i).Gate)
             rawMoverFile(num + 76) = tempIntarray(0)
             rawMoverFile(num + 77) = tempIntarray(1)
             rawMoverFile(num + 78) = tempIntarray(2)

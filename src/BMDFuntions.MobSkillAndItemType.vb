@@ -27,14 +27,14 @@ Partial Public Module BMDFuntions
         End With
             icount = icount + 1
         Next
-        Return (ret)
+        Return ret
     End Function
     Public Function EncodeMobSkillBMD(ByVal rawdata As Array) As Array
         Dim ret() As Byte
         Dim temp() As Byte
         Dim i, num As Integer
         Dim recordsize As Integer = 28
-        Dim maxrecord As Integer = (UBound(rawdata))
+        Dim maxrecord As Integer = UBound(rawdata)
         ReDim ret((maxrecord + 1) * recordsize - 1)
 
         For i = 0 To UBound(ret) Step recordsize
@@ -97,7 +97,7 @@ Partial Public Module BMDFuntions
             ret(icount).Flag = CVTByteToInteger(rawdata(i), rawdata(i + 1), rawdata(i + 2), rawdata(i + 3))
             icount = icount + 1
         Next
-        Return (ret)
+        Return ret
     End Function
     Public Function EncodeItemTypeBMD(ByVal rawdata As Array) As Array
         Dim ret() As Byte

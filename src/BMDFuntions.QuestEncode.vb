@@ -11,7 +11,7 @@ Partial Public Module BMDFuntions
         ' 2039. With no records UBound is -1, so the array is empty and the loop never runs.
         Dim filesize As Integer = (((UBound(rawdata) + 1) * encsize) - 1)
         ReDim data(filesize)
-        Dim mystr As String
+        Dim name As String
         ' Each pass writes one 680-byte record at startpos. i is the matching input index.
         For startpos = 0 To filesize Step encsize
             data(startpos) = rawdata(i).params
@@ -21,9 +21,9 @@ Partial Public Module BMDFuntions
             data(startpos + 4) = rawdata(i).npc
             ' Left keeps the name to 33 characters, the width of the name field at offsets 5 to
             ' 37.
-            mystr = Left(LTrim(RTrim(rawdata(i).name)) & str(0, 33), 33)
+            name = Left(LTrim(RTrim(rawdata(i).name)) & str(0, 33), 33)
             For ptr = startpos + 5 To startpos + 37
-                data(ptr) = Asc(Mid(mystr, (ptr - startpos - 4), 1))
+                data(ptr) = Asc(Mid(name, (ptr - startpos - 4), 1))
             Next ptr
             For x = 0 To 15
                 ' Step entries are 20 bytes each at offsets 38 to 357. For example, x = 15 starts

@@ -5,22 +5,23 @@ Partial Public Module BMDFuntions
 
         Dim tempAR() As Globals.CSkill
         Dim i, j, k, ID As Integer
-        Dim Sp As Integer = 52
+        Dim recordsize As Integer = 52
         ' Any error, such as reading past the end, shows the message, and the function returns
         ' Nothing.
         On Error GoTo ermsg
         ' The record size is inferred from the file length minus its 4 trailing bytes. If that
         ' remainder divides by 52, records are 52 bytes, otherwise 60. For example, a 108-byte
-        ' file gives UBound 107, 104/52 = 2, so Sp is 52. A length divisible by both sizes is read
-        ' as 52.
+        ' file gives UBound 107, 104/52 = 2, so recordsize is 52. A length divisible by both sizes
+        ' is read as 52.
         If ((UBound(rawdata, 1) - 3) / 52) <> Int((UBound(rawdata, 1) - 3) / 52) Then
-            Sp = 60
+            recordsize = 60
         End If
-        ' (N*Sp + 4 - 1 - 4)/Sp is just under N, and the Integer conversion rounds it up to N.
-        Dim ResultCount As Integer = ((UBound(rawdata, 1) - 4) / Sp)
+        ' (N*recordsize + 4 - 1 - 4)/recordsize is just under N, and the Integer conversion rounds
+        ' it up to N.
+        Dim ResultCount As Integer = ((UBound(rawdata, 1) - 4) / recordsize)
         ReDim tempAR(ResultCount - 1)
         ' READ item seqment
-        For i = 0 To UBound(rawdata, 1) - 4 Step Sp
+        For i = 0 To UBound(rawdata, 1) - 4 Step recordsize
             tempAR(ID).ID = ID
             For k = i + 0 To i + 30
                 j = rawdata(k)
@@ -52,7 +53,7 @@ Partial Public Module BMDFuntions
             tempAR(ID).DKBK = rawdata(i + 49)
             tempAR(ID).EME = rawdata(i + 50)
             tempAR(ID).MG = rawdata(i + 51)
-            If Sp > 52 Then
+            If recordsize > 52 Then
                 tempAR(ID).unka = rawdata(i + 52)
                 tempAR(ID).unkb = rawdata(i + 53)
                 tempAR(ID).unkc = rawdata(i + 54)
@@ -72,16 +73,16 @@ ermsg:
 
     Function EncodeSkillBMD(ByVal rawdata As Array, ByVal filetype As Integer) As Array
         Dim EncodedData() As Byte
-        Dim Sp, i, j As Integer
+        Dim recordsize, i, j As Integer
         Dim row As Integer
         Dim Count As Integer
 
-        Sp = 52
+        recordsize = 52
         ' Only filetype 0 writes 60-byte records; any other value writes 52.
-        If filetype = 0 Then Sp = 60 ' CS
+        If filetype = 0 Then recordsize = 60 ' CS
         Count = UBound(rawdata) + 1
-        ReDim EncodedData(Count * Sp - 1)
-        For i = 0 To UBound(EncodedData) Step Sp
+        ReDim EncodedData(Count * recordsize - 1)
+        For i = 0 To UBound(EncodedData) Step recordsize
             For j = 0 To 30
                 ' Names longer than 31 characters are cut off, and a 31-character name has no zero
                 ' terminator.
@@ -113,7 +114,7 @@ ermsg:
             EncodedData(i + 49) = rawdata(row).DKBK
             EncodedData(i + 50) = rawdata(row).EME
             EncodedData(i + 51) = rawdata(row).MG
-            If Sp > 52 Then ' CS
+            If recordsize > 52 Then ' CS
                 EncodedData(i + 52) = rawdata(row).unka
                 EncodedData(i + 53) = rawdata(row).unkb
                 EncodedData(i + 54) = rawdata(row).unkc
@@ -125,8 +126,8 @@ ermsg:
             End If
             row = row + 1
         Next i
-        ' After the loop, i equals Count*Sp, which is the first trailer index. For example, 2
-        ' records of 52 give i = 104.
+        ' After the loop, i equals Count*recordsize, which is the first trailer index. For example,
+        ' 2 records of 52 give i = 104.
         ReDim Preserve EncodedData(UBound(EncodedData) + 4)
         EncodedData(i) = 0 ' fix ending bytes
         EncodedData(i + 1) = 0

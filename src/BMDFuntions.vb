@@ -5,7 +5,6 @@
 Public Module BMDFuntions
 
     Public Function DecryptBMD(ByVal fb As Array) As Array
-        Dim x As Integer
         Dim i As Integer
         Dim db() As Byte
         Dim masks As Integer = 0
@@ -30,7 +29,6 @@ Public Module BMDFuntions
     End Function
 
     Public Function DecryptSBMD(ByVal fb As Array, ByVal recordsize As Integer, ByVal startindex As Integer, ByVal fstartindex As Integer) As Array
-        Dim x As Integer
         Dim i As Integer
         Dim db() As Byte
         Dim masks As Integer = startindex
@@ -60,7 +58,6 @@ Public Module BMDFuntions
     End Function
 
     Public Function EncryptBMD(ByVal fb As Array) As Array
-        Dim x As Integer
         Dim i As Integer
         Dim db() As Byte
         Dim masks As Integer = 0
@@ -79,7 +76,6 @@ Public Module BMDFuntions
     End Function
 
     Public Function EncryptSBMD(ByVal fb As Array, ByVal recordsize As Integer, ByVal startindex As Integer, ByVal fstartindex As Integer) As Array
-        Dim x As Integer
         Dim i As Integer
         Dim db() As Byte
         Dim masks As Integer = startindex
@@ -197,7 +193,7 @@ err1:
     End Function
 
     Public Function EncodeCreditBMD(ByVal rawdata As Array) As Array
-        Dim i, j, header As Integer
+        Dim i, j As Integer
         Dim RecordCount As Integer = UBound(rawdata) + 1
         Dim recordsize As Integer = 33
         Dim NewArray(0 To RecordCount * recordsize - 1) As Byte
