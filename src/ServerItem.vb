@@ -574,9 +574,9 @@ Public Class SItemFileRow
             Me.Parent = Value
         End Set
     End Property
-    ' OnCustomerChanged()
+    ' OnRowChanged()
     ' Tell our parent list to update itself.
-    Private Sub OnCustomerChanged()
+    Private Sub OnRowChanged()
         If (Not m_Editing) And (Not Parent Is Nothing) Then
             Parent.SItemFileRowChanged(Me)
         End If

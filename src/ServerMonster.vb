@@ -32,11 +32,11 @@ Public Class ServerMonster
 
         Me.Text = Appname & " - " & filename
 
-        Dim funcParameters As String
+        Dim path As String
         Dim RawTEXTData() As String
-        funcParameters = filepath & filename
+        path = filepath & filename
 
-        RawTEXTData = CommonFunctions.ReadTXTFile(funcParameters)
+        RawTEXTData = CommonFunctions.ReadTXTFile(path)
 
         SRMonData = TXTFunctions.ParseServerMonster(RawTEXTData)
         m_Smonfile = New SmonFileGridData
@@ -292,7 +292,7 @@ Public Class ServerMonster
 
         DataGrid1.TableStyles.Add(CommonTableStyle)
 
-        System.Windows.Forms.Cursor.Current = CType(oldCursor, System.Windows.Forms.Cursor)
+        System.Windows.Forms.Cursor.Current = oldCursor
     End Sub
 
     Private Sub ServerMonster_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
@@ -318,15 +318,15 @@ Public Class ServerMonster
             DataUnload()
 
             If CommonFunctions.PromptToSave() Then
-                Dim funcParameters As String
-                funcParameters = filepath & filename
+                Dim path As String
+                path = filepath & filename
 
                 ' Encodes the array after DataUnload, so the file reflects the grid as it was when
                 ' closing.
                 RawTEXTData = TXTFunctions.EncodeServerMonster(SRMonData, "")
-                System.Windows.Forms.Cursor.Current = CType(oldCursor, System.Windows.Forms.Cursor)
+                System.Windows.Forms.Cursor.Current = oldCursor
                 ' The message appears only when WriteTXTFile returns True.
-                If CommonFunctions.WriteTXTFile(funcParameters, RawTEXTData) Then MsgBox("File Saved")
+                If CommonFunctions.WriteTXTFile(path, RawTEXTData) Then MsgBox("File Saved")
             End If
         End If
     End Sub
@@ -338,38 +338,38 @@ Public Class ServerMonster
     Private Sub DataUnload()
         Dim x As Integer
 
-        For x = 0 To CType(m_Smonfile, IList).Count - 1
+        For x = 0 To m_Smonfile.Count - 1
             ' Each read goes through Object, so it is late-bound: property names are resolved by
             ' name only at run time, and a name the row type lacks still compiles and fails only
             ' when this runs.
-            SRMonData(x).Index = CType(CType(m_Smonfile, IList)(x), Object).Index
-            SRMonData(x).Rate = CType(CType(m_Smonfile, IList)(x), Object).Rate
-            SRMonData(x).Name = CType(CType(m_Smonfile, IList)(x), Object).Name
-            SRMonData(x).Level = CType(CType(m_Smonfile, IList)(x), Object).Level
-            SRMonData(x).HP = CType(CType(m_Smonfile, IList)(x), Object).HP
-            SRMonData(x).MP = CType(CType(m_Smonfile, IList)(x), Object).MP
-            SRMonData(x).DamMin = CType(CType(m_Smonfile, IList)(x), Object).DamMin
-            SRMonData(x).DamMax = CType(CType(m_Smonfile, IList)(x), Object).DamMax
-            SRMonData(x).Defense = CType(CType(m_Smonfile, IList)(x), Object).Defense
-            SRMonData(x).MDefense = CType(CType(m_Smonfile, IList)(x), Object).MDefense
-            SRMonData(x).AttackRate = CType(CType(m_Smonfile, IList)(x), Object).AttackRate
-            SRMonData(x).DefenseRate = CType(CType(m_Smonfile, IList)(x), Object).DefenseRate
-            SRMonData(x).MoveRange = CType(CType(m_Smonfile, IList)(x), Object).MoveRange
-            SRMonData(x).AttackType = CType(CType(m_Smonfile, IList)(x), Object).AttackType
-            SRMonData(x).AttackRange = CType(CType(m_Smonfile, IList)(x), Object).AttackRange
-            SRMonData(x).ViewRange = CType(CType(m_Smonfile, IList)(x), Object).ViewRange
-            SRMonData(x).MoveSpeed = CType(CType(m_Smonfile, IList)(x), Object).MoveSpeed
-            SRMonData(x).AttackSpeed = CType(CType(m_Smonfile, IList)(x), Object).AttackSpeed
-            SRMonData(x).RegenTime = CType(CType(m_Smonfile, IList)(x), Object).RegenTime
-            SRMonData(x).Attrib = CType(CType(m_Smonfile, IList)(x), Object).Attrib
-            SRMonData(x).ItemRate = CType(CType(m_Smonfile, IList)(x), Object).ItemRate
-            SRMonData(x).MoneyRate = CType(CType(m_Smonfile, IList)(x), Object).MoneyRate
-            SRMonData(x).MaxItemLevel = CType(CType(m_Smonfile, IList)(x), Object).MaxItemLevel
-            SRMonData(x).DWind = CType(CType(m_Smonfile, IList)(x), Object).DWind
-            SRMonData(x).DPoi = CType(CType(m_Smonfile, IList)(x), Object).DPoi
-            SRMonData(x).DIce = CType(CType(m_Smonfile, IList)(x), Object).DIce
-            SRMonData(x).DLight = CType(CType(m_Smonfile, IList)(x), Object).DLight
-            SRMonData(x).DFire = CType(CType(m_Smonfile, IList)(x), Object).DFire
+            SRMonData(x).Index = m_Smonfile(x).Index
+            SRMonData(x).Rate = m_Smonfile(x).Rate
+            SRMonData(x).Name = m_Smonfile(x).Name
+            SRMonData(x).Level = m_Smonfile(x).Level
+            SRMonData(x).HP = m_Smonfile(x).HP
+            SRMonData(x).MP = m_Smonfile(x).MP
+            SRMonData(x).DamMin = m_Smonfile(x).DamMin
+            SRMonData(x).DamMax = m_Smonfile(x).DamMax
+            SRMonData(x).Defense = m_Smonfile(x).Defense
+            SRMonData(x).MDefense = m_Smonfile(x).MDefense
+            SRMonData(x).AttackRate = m_Smonfile(x).AttackRate
+            SRMonData(x).DefenseRate = m_Smonfile(x).DefenseRate
+            SRMonData(x).MoveRange = m_Smonfile(x).MoveRange
+            SRMonData(x).AttackType = m_Smonfile(x).AttackType
+            SRMonData(x).AttackRange = m_Smonfile(x).AttackRange
+            SRMonData(x).ViewRange = m_Smonfile(x).ViewRange
+            SRMonData(x).MoveSpeed = m_Smonfile(x).MoveSpeed
+            SRMonData(x).AttackSpeed = m_Smonfile(x).AttackSpeed
+            SRMonData(x).RegenTime = m_Smonfile(x).RegenTime
+            SRMonData(x).Attrib = m_Smonfile(x).Attrib
+            SRMonData(x).ItemRate = m_Smonfile(x).ItemRate
+            SRMonData(x).MoneyRate = m_Smonfile(x).MoneyRate
+            SRMonData(x).MaxItemLevel = m_Smonfile(x).MaxItemLevel
+            SRMonData(x).DWind = m_Smonfile(x).DWind
+            SRMonData(x).DPoi = m_Smonfile(x).DPoi
+            SRMonData(x).DIce = m_Smonfile(x).DIce
+            SRMonData(x).DLight = m_Smonfile(x).DLight
+            SRMonData(x).DFire = m_Smonfile(x).DFire
         Next
 
     End Sub
@@ -399,7 +399,7 @@ Public Class ServerMonster
         If afterCurrentCellChanged AndAlso hti.Row < bm.Count AndAlso hti.Type = DataGrid.HitTestType.Cell AndAlso (hti.Column = COLUMN_ALLOWBUY Or hti.Column = COLUMN_ALLOWSELL Or hti.Column = COLUMN_ENABLED) AndAlso TypeOf DataGrid1.Item(hti.Row, hti.Column) Is Boolean Then
             ' Only a Boolean cell is toggled; the monster grid's columns 4 to 6 (HP, MP, Min Dmg)
             ' hold numbers, so a click there just selects the cell.
-            DataGrid1.Item(hti.Row, hti.Column) = CType(Not CType(DataGrid1.Item(hti.Row, hti.Column), Boolean), Object)
+            DataGrid1.Item(hti.Row, hti.Column) = Not CType(DataGrid1.Item(hti.Row, hti.Column), Boolean)
         End If
 
         ' Reset after every click, so only the click that changes the current cell can toggle.
@@ -424,14 +424,14 @@ Public Class ServerMonster
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
         DataUnload()
 
-        Dim funcParameters As String
-        funcParameters = filepath & filename
+        Dim path As String
+        path = filepath & filename
 
         RawTEXTData = TXTFunctions.EncodeServerMonster(SRMonData, "")
-        System.Windows.Forms.Cursor.Current = CType(oldCursor, System.Windows.Forms.Cursor)
+        System.Windows.Forms.Cursor.Current = oldCursor
         ' Cleared once written, so closing afterwards does not ask again unless further edits set
         ' it, and a failed write still leaves the edits to the prompt.
-        If CommonFunctions.WriteTXTFile(funcParameters, RawTEXTData) Then MsgBox("File Saved") : DataGrid1.DataSource.HasUpdates = False
+        If CommonFunctions.WriteTXTFile(path, RawTEXTData) Then MsgBox("File Saved") : DataGrid1.DataSource.HasUpdates = False
     End Sub
 
 End Class
