@@ -10,7 +10,7 @@ Public Class EventBag
     ''' LoadFlg stays False until here, so value changes raised while the designer sets up the
     ''' controls are ignored.
     ''' </summary>
-    Private Sub Shop_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub EventBag_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadFlg = True
         Dim FILE_NAME As String = ServerPath & "\" & SDATA & "\" & SLANG & "\" & LCase(UserLang) & "\item(" & LCase(UserLang) & ").txt"
         Dim Line() As String = ReadTXTFile(FILE_NAME)
@@ -45,15 +45,15 @@ Public Class EventBag
         If curcount < 255 Then
             For y As Integer = curcount + 1 To 255
                 SRShopData(y).Type = -1
-                SRShopData(y).Num = CStr(-1)
+                SRShopData(y).Num = -1
             Next
         End If
 
-        csStore.Value = CType(shop, Decimal)
+        csStore.Value = shop
         ' The record is set to 1 before the controls are filled. Their change handlers write back
         ' into slot csRecord.Value - 1, so this keeps those writes in slot 0.
         csRecord.Value = 1
-        cbItems.Text = GetLookupName(SRShopData(0).Type, CInt(SRShopData(0).Num))
+        cbItems.Text = GetLookupName(SRShopData(0).Type, SRShopData(0).Num)
         ' A TrackBar throws if a value from the file falls outside its range: durability 0 to 255,
         ' level 0 to 15, option 0 to 7.
         tbDurability.Value = SRShopData(0).Dur
@@ -81,7 +81,7 @@ Public Class EventBag
         End If
 
         Dim FILE_NAME As String = ServerPath & "\" & SDATA & "\eventitembag" & csub & ".txt"
-        Dim Line() As String = New String(255) {}
+        Dim Line(255) As String
 
         For X As Integer = 0 To 255
             ' CInt(True) is -1 in VB, so a checked box stores -1 and is written to the file as 1.
@@ -93,7 +93,7 @@ Public Class EventBag
                 Line(X) = SRShopData(X).Type.ToString & " " & SRShopData(X).Num.ToString & " " & _
                     SRShopData(X).Level.ToString & " " & SRShopData(X).Dur.ToString & " " & _
                     SRShopData(X).Luck.ToString & " " & SRShopData(X).Skill.ToString & " " & SRShopData(X).Options.ToString & " // " & _
-                    GetLookupName(SRShopData(X).Type, CInt(SRShopData(X).Num))
+                    GetLookupName(SRShopData(X).Type, SRShopData(X).Num)
             Else
                 Line(X) = Nothing
             End If
@@ -117,19 +117,19 @@ Public Class EventBag
 
     Private Function GetLookupInfo(ByVal Name As String) As System.Array
 
-        Dim Tmp(1) As Integer
+        Dim info(1) As Integer
         ' No match leaves -1, -1, which marks the slot empty.
-        Tmp(0) = -1 : Tmp(1) = -1
+        info(0) = -1 : info(1) = -1
 
         For X As Integer = 0 To UBound(SRItemData)
             If SRItemData(X).Name = Name Then
-                Tmp(0) = SRItemData(X).Category
-                Tmp(1) = SRItemData(X).ItemID
-                Return Tmp
+                info(0) = SRItemData(X).Category
+                info(1) = SRItemData(X).ItemID
+                Return info
             End If
         Next
 
-        Return Tmp
+        Return info
     End Function
 
     Private Sub LoadCBItem()
@@ -149,60 +149,60 @@ Public Class EventBag
 
         If Not LoadFlg Then Exit Sub
 
-        Dim tmp As Integer = Convert.ToInt32(csRecord.Value)
+        Dim rcd As Integer = csRecord.Value
         ' Showing a slot fires the edit handlers, so the earlier unsaved state is put back
         ' afterward.
         Dim savedupdateflg As Boolean = UpdateFlg
 
-        cbItems.Text = GetLookupName(SRShopData(tmp - 1).Type, CInt(SRShopData(tmp - 1).Num))
-        tbDurability.Value = SRShopData(tmp - 1).Dur
-        txtDUR.Text = SRShopData(tmp - 1).Dur.ToString
-        tbLevel.Value = SRShopData(tmp - 1).Level
-        txtLevel.Text = SRShopData(tmp - 1).Level.ToString
-        tbOptions.Value = SRShopData(tmp - 1).Options
-        txtOption.Text = SRShopData(tmp - 1).Options.ToString
-        chSkill.Checked = (SRShopData(tmp - 1).Skill <> 0)
-        chLuck.Checked = (SRShopData(tmp - 1).Luck <> 0)
+        cbItems.Text = GetLookupName(SRShopData(rcd - 1).Type, SRShopData(rcd - 1).Num)
+        tbDurability.Value = SRShopData(rcd - 1).Dur
+        txtDUR.Text = SRShopData(rcd - 1).Dur.ToString
+        tbLevel.Value = SRShopData(rcd - 1).Level
+        txtLevel.Text = SRShopData(rcd - 1).Level.ToString
+        tbOptions.Value = SRShopData(rcd - 1).Options
+        txtOption.Text = SRShopData(rcd - 1).Options.ToString
+        chSkill.Checked = (SRShopData(rcd - 1).Skill <> 0)
+        chLuck.Checked = (SRShopData(rcd - 1).Luck <> 0)
 
         UpdateFlg = savedupdateflg
 
     End Sub
 
     Private Sub tbDurability_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbDurability.ValueChanged
-        SRShopData(Convert.ToInt32(csRecord.Value - 1)).Dur = tbDurability.Value
+        SRShopData(csRecord.Value - 1).Dur = tbDurability.Value
         txtDUR.Text = tbDurability.Value.ToString
         UpdateFlg = True
     End Sub
 
     Private Sub tbLevel_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbLevel.ValueChanged
-        SRShopData(Convert.ToInt32(csRecord.Value - 1)).Level = tbLevel.Value
+        SRShopData(csRecord.Value - 1).Level = tbLevel.Value
         txtLevel.Text = tbLevel.Value.ToString
         UpdateFlg = True
     End Sub
 
     Private Sub tbOptions_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbOptions.ValueChanged
-        SRShopData(Convert.ToInt32(csRecord.Value - 1)).Options = tbOptions.Value
+        SRShopData(csRecord.Value - 1).Options = tbOptions.Value
         txtOption.Text = tbOptions.Value.ToString
         UpdateFlg = True
     End Sub
 
     Private Sub chLuck_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chLuck.CheckedChanged
-        SRShopData(Convert.ToInt32(csRecord.Value - 1)).Luck = CInt(chLuck.Checked)
+        SRShopData(csRecord.Value - 1).Luck = CInt(chLuck.Checked)
         UpdateFlg = True
     End Sub
 
     Private Sub chSkill_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chSkill.CheckedChanged
-        SRShopData(Convert.ToInt32(csRecord.Value - 1)).Skill = CInt(chSkill.Checked)
+        SRShopData(csRecord.Value - 1).Skill = CInt(chSkill.Checked)
         UpdateFlg = True
     End Sub
 
     Private Sub cbItems_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbItems.SelectedValueChanged
         ' The slot's own name, as shown when the slot is viewed, keeps its item even when another
         ' item has the same name.
-        If cbItems.Text = GetLookupName(SRShopData(Convert.ToInt32(csRecord.Value - 1)).Type, CInt(SRShopData(Convert.ToInt32(csRecord.Value - 1)).Num)) Then Exit Sub
-        Dim tTmp As Integer() = CType(GetLookupInfo(cbItems.Text), Integer())
-        SRShopData(Convert.ToInt32(csRecord.Value - 1)).Type = tTmp(0)
-        SRShopData(Convert.ToInt32(csRecord.Value - 1)).Num = CStr(tTmp(1))
+        If cbItems.Text = GetLookupName(SRShopData(csRecord.Value - 1).Type, SRShopData(csRecord.Value - 1).Num) Then Exit Sub
+        Dim info() As Integer = GetLookupInfo(cbItems.Text)
+        SRShopData(csRecord.Value - 1).Type = info(0)
+        SRShopData(csRecord.Value - 1).Num = info(1)
         UpdateFlg = True
 
     End Sub
@@ -220,7 +220,7 @@ Public Class EventBag
             End If
         End If
 
-        LoadShop(Convert.ToInt32(csStore.Value))
+        LoadShop(csStore.Value)
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
@@ -228,7 +228,7 @@ Public Class EventBag
         MsgBox("Shop Saved")
     End Sub
 
-    Private Sub Shop_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub EventBag_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' Closing goes ahead whether or not the user chooses to save.
         If UpdateFlg Then
             If PromptToSave() Then

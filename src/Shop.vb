@@ -165,7 +165,7 @@ Public Class Shop
         'Updates the textboxes and trackbars to contain the values for the requested record
 
         Dim rcd As Integer
-        Dim UpdateFlg_tmp As Boolean
+        Dim savedupdateflg As Boolean
 
         If Not LoadFlg Then
             Exit Sub
@@ -176,7 +176,7 @@ Public Class Shop
 
         ' Showing a slot fires the edit handlers below, so the flag is restored afterwards and
         ' viewing is not counted as a change.
-        UpdateFlg_tmp = UpdateFlg
+        savedupdateflg = UpdateFlg
 
 
         cbItems.Text = GetLookupName(SRShopData(rcd - 1).Type, SRShopData(rcd - 1).Num)
@@ -193,7 +193,7 @@ Public Class Shop
         chSkill.Checked = SRShopData(rcd - 1).Skill
         chLuck.Checked = SRShopData(rcd - 1).Luck
 
-        UpdateFlg = UpdateFlg_tmp
+        UpdateFlg = savedupdateflg
 
     End Sub
     Private Sub tbDurability_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbDurability.ValueChanged
@@ -273,7 +273,7 @@ Public Class Shop
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
-        'User pressed savevi button
+        'User pressed save button
 
         SaveShop(currentshop)
         MsgBox("Shop Saved")
