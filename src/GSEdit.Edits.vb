@@ -1,9 +1,9 @@
 Partial Public Class GSEdit
     Inherits System.Windows.Forms.Form
 
-#Region "Monsters"
+#Region "Level and Price Events"
 
-#Region "Event and Drop Rates"
+#Region "Validating and TextChanged Events"
     ''' <summary>
     ''' Rejects a level above txtMaxLvl but accepts an equal one: with a max of 400, 400 passes and
     ''' 401 is refused. sender is Object, so .Text is bound late and this compiles only with Option
@@ -232,9 +232,9 @@ Partial Public Class GSEdit
     End Sub
 #End Region
 
-#Region "Soccerball"
+#Region "Soul Barrier"
     ''' <summary>
-    ''' Soccer ball values only set the change flag. Their content is not checked.
+    ''' Soul barrier values only set the change flag. Their content is not checked.
     ''' </summary>
     Private Sub txtSBP_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSBP.TextChanged
         Me.hasupdates = True

@@ -12,10 +12,10 @@ Partial Public Class GSEdit
         ' leaves the method before a single byte is written, so the event levels stay as they were
         ' in the file.
         Select Case baseoffset
-            Case 521240
-                offset = 774192
-            Case 524312
-                offset = 1125936
+            Case &H7F418
+                offset = &HBD030
+            Case &H80018
+                offset = &H112E30
             Case Else
                 Exit Sub
         End Select

@@ -255,8 +255,6 @@ Public Module Globals
         Dim DFire As Integer
     End Structure
 
-#Region "GSEdit"
-#Region "Soccerball"
 
     Public Structure SMonSB
         Dim Index As Integer
@@ -273,8 +271,6 @@ Public Module Globals
     End Structure
 
 
-#End Region
-#End Region
     ''' <summary>
     ''' Num is a String while the other fields are Integer, so numeric use of it needs a conversion.
     ''' </summary>
@@ -288,7 +284,6 @@ Public Module Globals
         Dim Options As Integer
     End Structure
 
-#Region "GSEdit"
     ''' <summary>
     ''' SGate and CGate are identical field for field but are separate types. Moving a gate from one
     ''' to the other means copying each field.
@@ -338,14 +333,12 @@ Public Module Globals
         Dim Cost As Integer
         Dim Gate As Integer
     End Structure
-#End Region
 
     Public Structure CIType
         Dim ID As Integer
         Dim Flag As Integer
     End Structure
 
-#Region "GSEdit"
     ''' <summary>
     ''' Holds 43 Byte fields after ID and name: bytea to bytez is 26, byteAA to byteQQ is 17. Each
     ''' holds 0 to 255, and a larger value given to CByte throws OverflowException.
@@ -397,7 +390,6 @@ Public Module Globals
         Dim bytePP As Byte
         Dim byteQQ As Byte
     End Structure
-#End Region
 
     Public Structure CSlide
         Dim Header As String
