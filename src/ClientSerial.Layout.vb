@@ -17,7 +17,7 @@ Partial Public Class ClientSerial
         Me.txtClientSerial.ReadOnly = True
         Me.txtVersion.ReadOnly = True
         ' A click on this label shows cofee.
-        Me.Label16 = Caption(Me, "Coffee", 400, 11)
+        Me.lblCoffee = Caption(Me, "Coffee", 400, 11)
 
         Me.TabControl1 = New System.Windows.Forms.TabControl
         Me.TabControl1.Location = New System.Drawing.Point(8, 36)

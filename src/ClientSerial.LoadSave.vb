@@ -44,16 +44,16 @@ Partial Public Class ClientSerial
         ' The whole executable is held in fb. Every later read and write indexes into this array,
         ' and Save writes the entire array back.
         fb = ReadLFile(mainfile)
-        Dim mfm As New loadmain
-        mfm.ShowDialog()
+        Dim offsetdlg As New loadmain
+        offsetdlg.ShowDialog()
         ' All offsets are copied from the dialog after it closes and before any Get call uses
         ' them.
-        serialoffset = mfm.serialoffset
-        baseoffset = mfm.baseoffset
-        jeweloffset = mfm.jeweloffset
-        jeweloffset102 = mfm.jeweloffset102
-        connectoffset = mfm.connectoffset
-        mfm.Dispose()
+        serialoffset = offsetdlg.serialoffset
+        baseoffset = offsetdlg.baseoffset
+        jeweloffset = offsetdlg.jeweloffset
+        jeweloffset102 = offsetdlg.jeweloffset102
+        connectoffset = offsetdlg.connectoffset
+        offsetdlg.Dispose()
 
         txtClientSerial.Text = GetSerial()
         txtVersion.Text = GetVersion()
@@ -555,7 +555,7 @@ Partial Public Class ClientSerial
 
     End Sub
 
-    Private Sub Label16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label16.Click
+    Private Sub lblCoffee_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblCoffee.Click
         Dim infoform As New cofee
         infoform.ShowDialog()
         infoform.Dispose()
