@@ -177,8 +177,7 @@ Public Module CommonFunctions
     End Function
 
     Function GetFileInfo(ByVal filename As String) As System.IO.FileInfo
-        Dim info As New System.IO.FileInfo(filename)
-        Return info
+        Return New System.IO.FileInfo(filename)
     End Function
 
     Function PromptToSave() As Boolean
@@ -306,9 +305,9 @@ Public Module CommonFunctions
 
         Select Case filenam
             Case "" 'if user presses cancel, filename returned will be blank.  return blank filename and path.
-                Dim dead As New FileData
+                Dim blank As New FileData
                 filedialog.Dispose()
-                Return dead
+                Return blank
             Case Else
                 ' This splits at each backslash. "C:\Games\data\x.bin" gives the path
                 ' "C:\Games\data\" and the name "x.bin".

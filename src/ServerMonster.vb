@@ -385,9 +385,9 @@ Public Class ServerMonster
         Dim hti As DataGrid.HitTestInfo = DataGrid1.HitTest(p)
 
         ' Zero-based indices into the displayed column order, not property names.
-        Const COLUMN_ALLOWBUY As Integer = 4
-        Const COLUMN_ALLOWSELL As Integer = 5
-        Const COLUMN_ENABLED As Integer = 6
+        Const COLUMN_HP As Integer = 4
+        Const COLUMN_MP As Integer = 5
+        Const COLUMN_DAMMIN As Integer = 6
 
         Dim bm As BindingManagerBase = BindingContext(DataGrid1.DataSource, DataGrid1.DataMember)
 
@@ -396,7 +396,7 @@ Public Class ServerMonster
 
         ' Checking hti.Row < bm.Count keeps clicks on the empty new-row line at the bottom from
         ' being toggled.
-        If afterCurrentCellChanged AndAlso hti.Row < bm.Count AndAlso hti.Type = DataGrid.HitTestType.Cell AndAlso (hti.Column = COLUMN_ALLOWBUY Or hti.Column = COLUMN_ALLOWSELL Or hti.Column = COLUMN_ENABLED) AndAlso TypeOf DataGrid1.Item(hti.Row, hti.Column) Is Boolean Then
+        If afterCurrentCellChanged AndAlso hti.Row < bm.Count AndAlso hti.Type = DataGrid.HitTestType.Cell AndAlso (hti.Column = COLUMN_HP Or hti.Column = COLUMN_MP Or hti.Column = COLUMN_DAMMIN) AndAlso TypeOf DataGrid1.Item(hti.Row, hti.Column) Is Boolean Then
             ' Only a Boolean cell is toggled; the monster grid's columns 4 to 6 (HP, MP, Min Dmg)
             ' hold numbers, so a click there just selects the cell.
             DataGrid1.Item(hti.Row, hti.Column) = Not CType(DataGrid1.Item(hti.Row, hti.Column), Boolean)
