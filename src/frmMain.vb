@@ -381,13 +381,13 @@ Public Class frmMain
 	End Sub
 	
 	Private Sub menuMYGSFCMD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuMYGSFCMD.Click
-		Dim GFCMDE As New MyGSFunDLLCmd
-		GFCMDE.Show()
+		Dim CmdEditor As New MyGSFunDLLCmd
+		CmdEditor.Show()
 	End Sub
 	
 	Private Sub menuMYGSFWRP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuMYGSFWRP.Click
-		Dim GFWRPE As New MyGSFunDllWarp
-		GFWRPE.Show()
+		Dim WarpEditor As New MyGSFunDllWarp
+		WarpEditor.Show()
 	End Sub
 	
 	''' <summary>
