@@ -71,8 +71,8 @@ err1: MsgBox("File Is Not A Valid Gate.BMD format")
     Public Function ParseMoverBMD(ByVal rawdata As Array) As Array
         Dim Mover() As CMover
         Dim num As Integer
-        Dim num2 As Integer
-        Dim num3 As Integer
+        Dim pos As Integer
+        Dim n As Integer
         Dim i As Integer
         Dim dataIncrements As Integer
 
@@ -82,30 +82,30 @@ err1: MsgBox("File Is Not A Valid Gate.BMD format")
         ' below as the byte index.
         i = CInt((UBound(rawdata) - 4) / dataIncrements)
         ReDim Mover(i - 1)
-        num3 = 0
+        n = 0
         On Error GoTo err1
 
-        For num2 = 0 To UBound(rawdata) Step dataIncrements
-            Mover(num3).ID = CVTByteToInteger(rawdata(num2), rawdata(num2 + 1), rawdata(num2 + 2), rawdata(num2 + 3))
-            For i = num2 + 4 To num2 + 4 + 31
+        For pos = 0 To UBound(rawdata) Step dataIncrements
+            Mover(n).ID = CVTByteToInteger(rawdata(pos), rawdata(pos + 1), rawdata(pos + 2), rawdata(pos + 3))
+            For i = pos + 4 To pos + 4 + 31
                 num = rawdata(i)
                 ' Zero padding becomes a space so the RTrim below strips it; a zero inside a name
                 ' also turns into a space.
                 If num = 0 Then num = &H20
-                Mover(num3).Sname = Mover(num3).Sname & Chr(num)
+                Mover(n).Sname = Mover(n).Sname & Chr(num)
             Next i
-            For i = num2 + 4 + 31 + 1 To num2 + 4 + 31 + 1 + 31
+            For i = pos + 4 + 31 + 1 To pos + 4 + 31 + 1 + 31
                 num = rawdata(i)
                 If num = 0 Then num = &H20
-                Mover(num3).Cname = Mover(num3).Cname & Chr(num)
+                Mover(n).Cname = Mover(n).Cname & Chr(num)
             Next i
-            Mover(num3).Level = CVTByteToInteger(rawdata(num2 + 68), rawdata(num2 + 69), rawdata(num2 + 70), rawdata(num2 + 71))
-            Mover(num3).Cost = CVTByteToInteger(rawdata(num2 + 72), rawdata(num2 + 73), rawdata(num2 + 74), rawdata(num2 + 75))
-            Mover(num3).Gate = CVTByteToInteger(rawdata(num2 + 76), rawdata(num2 + 77), rawdata(num2 + 78), rawdata(num2 + 79))
-            Mover(num3).Cname = RTrim(Mover(num3).Cname)
-            Mover(num3).Sname = RTrim(Mover(num3).Sname)
-            num3 = num3 + 1
-        Next num2
+            Mover(n).Level = CVTByteToInteger(rawdata(pos + 68), rawdata(pos + 69), rawdata(pos + 70), rawdata(pos + 71))
+            Mover(n).Cost = CVTByteToInteger(rawdata(pos + 72), rawdata(pos + 73), rawdata(pos + 74), rawdata(pos + 75))
+            Mover(n).Gate = CVTByteToInteger(rawdata(pos + 76), rawdata(pos + 77), rawdata(pos + 78), rawdata(pos + 79))
+            Mover(n).Cname = RTrim(Mover(n).Cname)
+            Mover(n).Sname = RTrim(Mover(n).Sname)
+            n = n + 1
+        Next pos
         ParseMoverBMD = Mover
         Exit Function
 err1: MsgBox("File Is Not A Valid MoveReq.BMD format")

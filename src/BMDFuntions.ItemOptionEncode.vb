@@ -5,14 +5,14 @@ Partial Public Module BMDFuntions
     Function EncodeItemOptionBMD(ByVal rawdata As System.Array) As System.Array
         Dim itemoption() As Byte
         Dim i, j, k As Integer
-        Dim length, num1 As Integer
+        Dim length, lastrecord As Integer
         Dim tmpstr As String
         ' Each record is 76 bytes: a 33-byte name at offsets 0–32, then 43 setting bytes at 33–75.
         length = 76
-        num1 = UBound(rawdata, 1)
+        lastrecord = UBound(rawdata, 1)
         ' Sized for UBound+1 records, e.g. 3 records give 3*76 = 228 bytes. An empty array gives
         ' UBound -1, so no records are written.
-        ReDim itemoption(num1 * length + length - 1)
+        ReDim itemoption(lastrecord * length + length - 1)
         ' k is the record index and advances with i, so i is always k*76.
         For i = 0 To UBound(itemoption) Step length
             ' The name is trimmed, then padded and cut to exactly 33 characters so the following
